@@ -1,0 +1,533 @@
+Option Strict Off
+Option Explicit On
+Imports System.Threading
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Position 0 is the default selection. The groups stay disabled at startup, before any port
+    ''' has been opened.
+    ''' </summary>
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Posizione.SelectedIndex = 0
+        GroupBox1.Enabled = False
+        GroupBox2.Enabled = False
+        GroupBox3.Enabled = False
+        GroupBox5.Enabled = False
+        ' TextLength is an Integer. Option Strict Off lets it be assigned to Text without an
+        ' explicit conversion.
+        Caratteri.Text = Messaggio.TextLength
+    End Sub
+    Private Sub Form1_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
+        On Error Resume Next
+
+    End Sub
+    ''' <summary>
+    ''' These display controls pass focus straight to TabControl1, so they never keep the keyboard
+    ''' focus themselves.
+    ''' </summary>
+    Private Sub Datalog_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Datalog.GotFocus
+        TabControl1.Focus()
+    End Sub
+
+    Private Sub Posizione_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Posizione.GotFocus
+        TabControl1.Focus()
+    End Sub
+    Private Sub CREG_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CREG.GotFocus
+        TabControl1.Focus()
+    End Sub
+    Private Sub Info_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Info.GotFocus
+        TabControl1.Focus()
+    End Sub
+
+    Private Sub COPS_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles COPS.GotFocus
+        TabControl1.Focus()
+    End Sub
+
+    ''' <summary>
+    ''' X1 and X2 hand focus to Base instead, so typing continues in the PIN field group.
+    ''' </summary>
+    Private Sub X1_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles X1.GotFocus
+        Base.Focus()
+    End Sub
+
+    Private Sub X2_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles X2.GotFocus
+        Base.Focus()
+    End Sub
+
+    ''' <summary>
+    ''' Each index enables a larger set of fields. exp1 is on for indexes 1 and 2, exp2 only for
+    ''' index 2. Any other index, such as -1 with no selection, leaves the controls unchanged.
+    ''' </summary>
+    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
+        If ComboBox1.SelectedIndex = 0 Then
+            PS1.Enabled = True
+            Base.Enabled = True
+            exp1.Enabled = False
+            exp2.Enabled = False
+            Cancella.Enabled = True
+            Salva_Mod.Enabled = True
+            PS1.Focus()
+        ElseIf ComboBox1.SelectedIndex = 1 Then
+            PS1.Enabled = True
+            Base.Enabled = True
+            exp1.Enabled = True
+            exp2.Enabled = False
+            Cancella.Enabled = True
+            Salva_Mod.Enabled = True
+            PS1.Focus()
+        ElseIf ComboBox1.SelectedIndex = 2 Then
+            PS1.Enabled = True
+            Base.Enabled = True
+            exp1.Enabled = True
+            exp2.Enabled = True
+            Cancella.Enabled = True
+            Salva_Mod.Enabled = True
+            PS1.Focus()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Steps the status text through four stages with 300 ms pauses, so the calling thread is held
+    ''' for about 1.2 s in total.
+    ''' </summary>
+    Private Sub demos(ByVal Messaggio As String)
+        Status1.Text = Messaggio + " -    "
+        System.Threading.Thread.Sleep(300)
+        Status1.Text = Messaggio + " --   "
+        System.Threading.Thread.Sleep(300)
+        Status1.Text = Messaggio + " ---  "
+        System.Threading.Thread.Sleep(300)
+        Status1.Text = Messaggio + " ---->"
+        System.Threading.Thread.Sleep(300)
+        Status1.Text = Messaggio + " ---->"
+    End Sub
+
+    ''' <summary>
+    ''' Coms and Bd are Strings, but Option Strict Off lets the numeric literals below convert
+    ''' implicitly, so Coms becomes "1" to "4" and Bd becomes "110" to "115200".
+    ''' </summary>
+    Private Sub Connetti_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Connetti.Click
+        Dim Bd, Coms As String
+        If MenuItem4.Checked = True Then
+            Coms = 1
+        ElseIf MenuItem5.Checked = True Then
+            Coms = 2
+        ElseIf MenuItem6.Checked = True Then
+            Coms = 3
+        ElseIf MenuItem8.Checked = True Then
+            Coms = 4
+        End If
+
+        ' Each speed check is a separate If, not an ElseIf chain, so if several items were checked
+        ' the last one in this list would win.
+        If MenuItem11.Checked = True Then Bd = 110
+        If MenuItem12.Checked = True Then Bd = 300
+        If MenuItem13.Checked = True Then Bd = 1200
+        If MenuItem14.Checked = True Then Bd = 2400
+        If MenuItem15.Checked = True Then Bd = 4800
+        If MenuItem16.Checked = True Then Bd = 9600
+        If MenuItem17.Checked = True Then Bd = 19200
+        If MenuItem18.Checked = True Then Bd = 38400
+        If MenuItem19.Checked = True Then Bd = 57600
+        If MenuItem20.Checked = True Then Bd = 115200
+
+        With RS232
+            .CommPort = Coms
+            ' The MSComm Settings string is "baud,parity,databits,stopbits". For example, 9600
+            ' gives "9600,n,8,1": no parity, 8 data bits and 1 stop bit.
+            .Settings = Bd & ",n,8,1"
+        End With
+        Try
+            ' The button is disabled before the open attempt so a second click cannot try to open
+            ' the same port again. The Catch block re-enables it if opening fails.
+            Connetti.Enabled = False
+            ' The port label is filled in before the open attempt, for example "COM3 9600.n.8.1"
+            ' with the commas shown as dots. The Catch block clears it again if PortOpen throws.
+            CREG.Text = "COM" & Coms & " " & RS232.Settings.Replace(",", ".")
+            ' Setting PortOpen throws if the port is missing or already in use. Control then skips
+            ' to the Catch block, so the connection thread is started only when the port opened.
+            RS232.PortOpen = True
+            ' apriporta runs on its own thread, so the form keeps responding while it works.
+            Dim mythread1 As New Thread(AddressOf apriporta)
+            mythread1.Name = "CONNESSIONE"
+            mythread1.Start()
+        Catch ex As Exception
+            Status2.Text = Msg.GetString("Msg2")
+            Connetti.Enabled = True
+            CREG.Clear()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Import resets the position and the button text, then disables GroupBox6 before ListaSMS
+    ''' starts on its own thread. Nothing here re-enables it.
+    ''' </summary>
+    Private Sub Importa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Importa.Click
+        Button2.Text = "Save"
+        Reset.Enabled = False
+        Posizione.SelectedIndex = 0
+        Datalog.AppendText(Msg.GetString("Msg22"))
+        GroupBox6.Enabled = False
+        Dim thr As New Thread(AddressOf ListaSMS)
+        thr.Name = "IMPORTA SMS"
+        thr.Start()
+    End Sub
+
+    Private Sub Cancella_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancella.Click
+        GroupBox2.Enabled = False
+        Datalog.AppendText(Msg.GetString("Msg23"))
+        ' The list and the raw Data buffer are emptied first, so entries from an earlier load are
+        ' not mixed with the reloaded ones.
+        ListView1.Items.Clear()
+        Data.Clear()
+        ' The phonebook command is written to the port before the reload thread is started.
+        ' Chr(34) supplies the quotes, so the line sent is AT^SPBD="SM" followed by CR LF.
+        RS232.Output = "AT^SPBD=" & Chr(34) & "SM" & Chr(34) & vbCr & vbLf
+
+        Dim thr As New Thread(AddressOf Ricarica_Rubrica)
+        thr.Name = "RICARICA RUBRICA"
+        thr.Start()
+    End Sub
+
+    Private Sub Salva_Mod_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Salva_Mod.Click
+        ' The ComboBox1 index decides how many fields must be filled. Index 0 checks P1 to P6,
+        ' index 1 adds P7 to P14, and index 2 adds P15 to P22. These match the fields enabled in
+        ' ComboBox1_SelectedIndexChanged.
+        If ComboBox1.SelectedIndex = 0 Then
+
+            ' Every empty field gets its own tip. The checks run one after another and do not stop
+            ' at the first failure.
+            If P1.TextLength = 0 Then
+                BallonTip.ShowEditTip(P1, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P2.TextLength = 0 Then
+                BallonTip.ShowEditTip(P2, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P3.TextLength = 0 Then
+                BallonTip.ShowEditTip(P3, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P4.TextLength = 0 Then
+                BallonTip.ShowEditTip(P4, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P5.TextLength = 0 Then
+                BallonTip.ShowEditTip(P5, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P6.TextLength = 0 Then
+                BallonTip.ShowEditTip(P6, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If PS1.TextLength <> 4 Then
+                BallonTip.ShowEditTip(PS1, Msg.GetString("Msg18"), Msg.GetString("Msg20"), BallonTip.BallonTipIcons.Critical)
+            End If
+
+            ' Saving needs PS1 to be exactly 4 characters and each of P1 to P6 to be exactly 1
+            ' character. The empty-field checks above only show tips and do not stop the method.
+            ' The save thread starts only from this line.
+            If PS1.TextLength = 4 And P1.TextLength = 1 And P2.TextLength = 1 And P3.TextLength = 1 And P4.TextLength = 1 And P5.TextLength = 1 And P6.TextLength = 1 Then
+                Datalog.AppendText(Msg.GetString("Msg24") & vbCr & vbLf)
+                Datalog.AppendText(Msg.GetString("Msg25"))
+                ListView1.Items.Clear()
+                Dim mm As New Thread(AddressOf Salva_Rubrica)
+                mm.Name = "SALVA RUBRICA"
+                mm.Start()
+            End If
+
+        ElseIf ComboBox1.SelectedIndex = 1 Then
+            If P7.TextLength = 0 Then
+                BallonTip.ShowEditTip(P7, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P8.TextLength = 0 Then
+                BallonTip.ShowEditTip(P8, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P9.TextLength = 0 Then
+                BallonTip.ShowEditTip(P9, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P10.TextLength = 0 Then
+                BallonTip.ShowEditTip(P10, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P11.TextLength = 0 Then
+                BallonTip.ShowEditTip(P11, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P12.TextLength = 0 Then
+                BallonTip.ShowEditTip(P12, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P13.TextLength = 0 Then
+                BallonTip.ShowEditTip(P13, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P14.TextLength = 0 Then
+                BallonTip.ShowEditTip(P14, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+
+            If P1.TextLength = 0 Then
+                BallonTip.ShowEditTip(P1, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P2.TextLength = 0 Then
+                BallonTip.ShowEditTip(P2, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P3.TextLength = 0 Then
+                BallonTip.ShowEditTip(P3, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P4.TextLength = 0 Then
+                BallonTip.ShowEditTip(P4, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P5.TextLength = 0 Then
+                BallonTip.ShowEditTip(P5, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P6.TextLength = 0 Then
+                BallonTip.ShowEditTip(P6, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If PS1.TextLength <> 4 Then
+                BallonTip.ShowEditTip(PS1, Msg.GetString("Msg18"), Msg.GetString("Msg20"), BallonTip.BallonTipIcons.Critical)
+            End If
+
+            ' Same rule as for index 0, extended to P7 to P14: every field must be exactly 1
+            ' character and PS1 exactly 4.
+            If PS1.TextLength = 4 And P1.TextLength = 1 And P2.TextLength = 1 And P3.TextLength = 1 And P4.TextLength = 1 And P5.TextLength = 1 And P6.TextLength = 1 And P7.TextLength = 1 And P8.TextLength = 1 And P9.TextLength = 1 And P10.TextLength = 1 And P11.TextLength = 1 And P12.TextLength = 1 And P13.TextLength = 1 And P14.TextLength = 1 Then
+                Datalog.AppendText(Msg.GetString("Msg24") & vbCr & vbLf)
+                Datalog.AppendText(Msg.GetString("Msg25"))
+                ListView1.Items.Clear()
+                Dim mm As New Thread(AddressOf Salva_Rubrica)
+                mm.Name = "SALVA RUBRICA"
+                mm.Start()
+            End If
+        ElseIf ComboBox1.SelectedIndex = 2 Then
+            If P15.TextLength = 0 Then
+                BallonTip.ShowEditTip(P15, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg76") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P16.TextLength = 0 Then
+                BallonTip.ShowEditTip(P16, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg76") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P17.TextLength = 0 Then
+                BallonTip.ShowEditTip(P17, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg76") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P18.TextLength = 0 Then
+                BallonTip.ShowEditTip(P18, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg76") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P19.TextLength = 0 Then
+                BallonTip.ShowEditTip(P19, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg76") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P20.TextLength = 0 Then
+                BallonTip.ShowEditTip(P20, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg76") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P21.TextLength = 0 Then
+                BallonTip.ShowEditTip(P21, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg76") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P22.TextLength = 0 Then
+                BallonTip.ShowEditTip(P22, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg76") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P7.TextLength = 0 Then
+                BallonTip.ShowEditTip(P7, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P8.TextLength = 0 Then
+                BallonTip.ShowEditTip(P8, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P9.TextLength = 0 Then
+                BallonTip.ShowEditTip(P9, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P10.TextLength = 0 Then
+                BallonTip.ShowEditTip(P10, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P11.TextLength = 0 Then
+                BallonTip.ShowEditTip(P11, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P12.TextLength = 0 Then
+                BallonTip.ShowEditTip(P12, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P13.TextLength = 0 Then
+                BallonTip.ShowEditTip(P13, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P14.TextLength = 0 Then
+                BallonTip.ShowEditTip(P14, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+
+            If P1.TextLength = 0 Then
+                BallonTip.ShowEditTip(P1, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P2.TextLength = 0 Then
+                BallonTip.ShowEditTip(P2, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P3.TextLength = 0 Then
+                BallonTip.ShowEditTip(P3, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P4.TextLength = 0 Then
+                BallonTip.ShowEditTip(P4, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P5.TextLength = 0 Then
+                BallonTip.ShowEditTip(P5, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If P6.TextLength = 0 Then
+                BallonTip.ShowEditTip(P6, Msg.GetString("Msg18"),
+                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
+            End If
+            If PS1.TextLength <> 4 Then
+                BallonTip.ShowEditTip(PS1, Msg.GetString("Msg18"), Msg.GetString("Msg20"), BallonTip.BallonTipIcons.Critical)
+            End If
+
+            ' For index 2, all of P1 to P22 must be exactly 1 character and PS1 exactly 4 before
+            ' the save thread starts.
+            If PS1.TextLength = 4 And P1.TextLength = 1 And P2.TextLength = 1 And P3.TextLength = 1 And P4.TextLength = 1 And P5.TextLength = 1 And P6.TextLength = 1 And P7.TextLength = 1 And P8.TextLength = 1 And P9.TextLength = 1 And P10.TextLength = 1 And P11.TextLength = 1 And P12.TextLength = 1 And P13.TextLength = 1 And P14.TextLength = 1 And P15.TextLength = 1 And P16.TextLength = 1 And P17.TextLength = 1 And P18.TextLength = 1 And P19.TextLength = 1 And P20.TextLength = 1 And P21.TextLength = 1 And P22.TextLength = 1 Then
+                Datalog.AppendText(Msg.GetString("Msg24") & vbCr & vbLf)
+                Datalog.AppendText(Msg.GetString("Msg25"))
+                ListView1.Items.Clear()
+                Dim mm As New Thread(AddressOf Salva_Rubrica)
+                mm.Name = "SALVA RUBRICA"
+                mm.Start()
+            End If
+        End If
+
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        ' Data is cleared on every click, even when validation fails and nothing is sent.
+        Data.Clear()
+        ' Numero is checked before Messaggio, so only one tip is shown per click. The message
+        ' length itself is not limited here.
+        If Numero.TextLength = 0 Then
+            BallonTip.ShowEditTip(Numero, Msg.GetString("Msg17"), Msg.GetString("Msg29"), BallonTip.BallonTipIcons.Info)
+
+        ElseIf Messaggio.TextLength = 0 Then
+            BallonTip.ShowEditTip(Messaggio, Msg.GetString("Msg17"), Msg.GetString("Msg28"), BallonTip.BallonTipIcons.Info)
+
+        Else
+            ' Reset is disabled and the button text returned to "Save" before the send thread
+            ' starts.
+            Reset.Enabled = False
+            Button2.Text = "Save"
+            If Posizione.SelectedIndex = 0 Then Datalog.AppendText(Msg.GetString("Msg27"))
+            If Posizione.SelectedIndex > 0 Then Datalog.AppendText(Msg.GetString("Msg26"))
+            GroupBox6.Enabled = False
+            ' Index 0 sends no delete. A higher index sends AT+CMGD with that index, for example
+            ' "AT+CMGD=3", before the send thread starts.
+            If Posizione.SelectedIndex > 0 Then
+                RS232.Output = "AT+CMGD=" & Posizione.SelectedIndex & vbCr & vbLf
+            End If
+            Dim thr As New Thread(AddressOf Invia_SMS)
+            thr.Name = "TESTO SMS"
+            thr.Start()
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' The menus and groups are disabled before the delete thread starts. Nothing in this method
+    ''' re-enables them.
+    ''' </summary>
+    Private Sub CancellaSMS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancellaSMS.Click
+        MenuItem30.Enabled = False
+        GroupBox3.Enabled = False
+        GroupBox2.Enabled = False
+        MenuItem10.Enabled = False
+        MenuItem23.Enabled = False
+        MenuItem24.Enabled = False
+        Reset.Enabled = False
+        Button2.Text = "Save"
+        ' The position is returned to 0 before deleting, as Importa and Reset also do.
+        Posizione.SelectedIndex = 0
+        Datalog.AppendText(Msg.GetString("Msg30"))
+        GroupBox6.Enabled = False
+        Data.Clear()
+        Dim thr As New Thread(AddressOf Cancella_SMS)
+        thr.Name = "CANCELLA SMS"
+        thr.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Returns the form to the new-message state: position 0 and the button reading "Save".
+    ''' </summary>
+    Private Sub Reset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Reset.Click
+        Reset.Enabled = False
+        Posizione.SelectedIndex = 0
+        Button2.Text = "Save"
+    End Sub
+    ''' <summary>
+    ''' PINPUK runs on its own thread, so the form is not held up while the PIN is being handled.
+    ''' </summary>
+    Private Sub PINbut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PINbut.Click
+        Dim thr As New Thread(AddressOf PINPUK)
+        thr.Name = "INSERIMENTO PIN"
+        thr.Start()
+    End Sub
+End Class
