@@ -23,6 +23,80 @@ Partial Public Class Form1
     '                     Variabili che contengono firmware, cod. IMEI e Produttore
     '================================================================================================
 
+    ''' <summary>
+    ''' Runs on the CONNESSIONE thread once the port is open: checks that the phone answers, gets the
+    ''' PIN or PUK through Form2 when the SIM asks for it, reads the phone's data, then loads the
+    ''' phonebook and the SMS list.
+    ''' </summary>
+    Private Sub apriporta()
+        Dim Operatore As String
+        demos(Msg.GetString("Msg3"))
+        ' Form2 resta aperto finché l'utente non lo chiude; poi la SIM deve essere pronta.
+        If InStr(Comando("AT+CPIN?"), "SIM PIN") <> 0 Or InStr(Me.Data.Text, "SIM PUK") <> 0 Then
+            Me.Form2.PUK.Enabled = InStr(Me.Data.Text, "SIM PUK") <> 0
+            Me.Form2.ShowDialog()
+        End If
+        ' Senza risposta, o con la SIM ancora bloccata, la porta viene chiusa.
+        If InStr(Comando("AT+CPIN?"), "READY") = 0 Then
+            Me.RS232.PortOpen = False
+            Me.Status2.Text = Msg.GetString("Msg1")
+            Me.CREG.Clear()
+            Me.Connetti.Enabled = True
+            Exit Sub
+        End If
+
+        demos(Msg.GetString("Msg4"))
+        Comando("AT+CMGF=1")
+        Me.Produttore = Valore("AT+CGMI")
+        Me.Firmware = Valore("AT+CGMR")
+        Me.IMEI = Valore("AT+CGSN")
+        Me.Segnale = Split(Valore("AT+CSQ"), ",")(0)
+        ' +COPS: 0,0,"<gestore>"
+        Operatore = Valore("AT+COPS?")
+        Me.Gestore = Replace(Mid(Operatore, InStr(Operatore, Chr(34)) + 1), Chr(34), "")
+        Me.Gest.Text = Me.Gestore
+        Me.COPS.Text = Me.Gestore
+        Me.Info.Text = "IMEI " & Me.IMEI
+        Me.Status2.Text = Msg.GetString("Msg6") & Me.Segnale
+        Me.Status3.Text = Me.Produttore & " " & Me.Firmware
+
+        Me.GroupBox1.Enabled = True
+        Me.GroupBox2.Enabled = True
+        Me.GroupBox5.Enabled = True
+        Me.MenuItem30.Enabled = True
+        servizi()
+        Ricarica_Rubrica()
+        ListaSMS()
+        demos(Msg.GetString("Msg5"))
+    End Sub
+
+    ''' <summary>
+    ''' Sends one command and waits, at most 5 s, for OK or ERROR; returns what the phone answered.
+    ''' </summary>
+    Private Function Comando(ByVal Testo As String) As String
+        Me.Data.Clear()
+        Me.RS232.Output = (Testo & Chr(13) & Chr(10))
+        For t As Integer = 1 To 50
+            System.Threading.Thread.Sleep(100)
+            If InStr(Me.Data.Text, "OK" & Chr(13) & Chr(10)) <> 0 Or InStr(Me.Data.Text, "ERROR") <> 0 Then Exit For
+        Next
+        Return Me.Data.Text
+    End Function
+
+    ''' <summary>
+    ''' The value the phone gives for a command: its first answer line, without the "+XXX: " head.
+    ''' </summary>
+    Private Function Valore(ByVal Testo As String) As String
+        For Each Riga As String In Split(Comando(Testo), Chr(13) & Chr(10))
+            If Riga = "ERROR" Or Riga = "OK" Then Exit For
+            If Riga <> "" And Not Riga.ToUpper.StartsWith("AT") Then
+                If Riga.StartsWith("+") Then Riga = Mid(Riga, InStr(Riga, ":") + 1).Trim
+                Return Riga
+            End If
+        Next
+        Return ""
+    End Function
+
 #End Region
 
 #Region " Invio multiplo di SMS "
@@ -774,7 +848,93 @@ splash:
 
 #End Region
 
+#Region " Rubrica "
+
+    ''' <summary>
+    ''' Reads the setting's entries of the SIM phonebook into ListView1 (n°, Number, Name).
+    ''' </summary>
+    Private Sub Ricarica_Rubrica()
+        Dim Campi() As String
+        ' Come in servizi, si lascia arrivare la risposta al comando precedente.
+        System.Threading.Thread.Sleep(500)
+        For Each Riga As String In Split(Comando("AT+CPBR=1,4"), Chr(13) & Chr(10))
+            ' +CPBR: <indice>,"<numero>",<tipo>,"<nome>"
+            If Riga.StartsWith("+CPBR: ") Then
+                Campi = Split(Mid(Riga, 8), ",")
+                Me.ListView1.Items.Add(New ListViewItem(New String() {Campi(0), Campi(1).Trim(Chr(34)), Campi(3).Trim(Chr(34))}))
+            End If
+        Next
+        Me.GroupBox2.Enabled = True
+        Me.Datalog.AppendText("OK!" & Chr(13) & Chr(10))
+    End Sub
+
+    ''' <summary>
+    ''' Writes the setting into the SIM phonebook, one entry per row of fields as it reads on screen:
+    ''' 1 the system password, 2 the local inputs, 3 and 4 the expansions that ComboBox1's model has.
+    ''' </summary>
+    Private Sub Salva_Rubrica()
+        Comando("AT+CPBW=1," & Chr(34) & Me.PS1.Text & Chr(34) & ",129," & Chr(34) & "Password" & Chr(34))
+        Comando("AT+CPBW=2," & Chr(34) & Me.X1.Text & Me.X2.Text & Me.P6.Text & Me.P5.Text & Me.P4.Text & Me.P3.Text & Me.P2.Text & Me.P1.Text & Chr(34) & ",129," & Chr(34) & "Inputs" & Chr(34))
+        If Me.ComboBox1.SelectedIndex >= 1 Then
+            Comando("AT+CPBW=3," & Chr(34) & Me.P14.Text & Me.P13.Text & Me.P12.Text & Me.P11.Text & Me.P10.Text & Me.P9.Text & Me.P8.Text & Me.P7.Text & Chr(34) & ",129," & Chr(34) & "Expansion 1" & Chr(34))
+        End If
+        If Me.ComboBox1.SelectedIndex = 2 Then
+            Comando("AT+CPBW=4," & Chr(34) & Me.P22.Text & Me.P21.Text & Me.P20.Text & Me.P19.Text & Me.P18.Text & Me.P17.Text & Me.P16.Text & Me.P15.Text & Chr(34) & ",129," & Chr(34) & "Expansion 2" & Chr(34))
+        End If
+        Ricarica_Rubrica()
+    End Sub
+
+#End Region
+
 #Region " Piedinatura gruppo SMS per il telefono handset. "
+
+    ''' <summary>
+    ''' Asks the phone for every SMS it holds, as stampa1 does; Timer1 turns the reply into ListView2
+    ''' and enables GroupBox6 again.
+    ''' </summary>
+    Private Sub ListaSMS()
+        Me.Posizione.SelectedIndex = 0
+        Me.GroupBox6.Enabled = False
+        Me.Data.Clear()
+        Me.ListView2.Items.Clear()
+        Me.RS232.Output = ("AT+CMGL=" & Chr(34) & "ALL" & Chr(34) & Chr(13) & Chr(10))
+    End Sub
+
+    ''' <summary>
+    ''' Moves what the phone sent into Data and into the terminal, then fills in the replies that no
+    ''' thread waits for: +CSCA into Centro, and the +CMGL list into ListView2.
+    ''' </summary>
+    Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        Dim Ricevuto, Testo As String
+        Dim Lista As Integer
+        Dim Campi(), Righe() As String
+        If Me.RS232.PortOpen = False Then Exit Sub
+        Ricevuto = Me.RS232.Input
+        If Ricevuto = "" Then Exit Sub
+        Me.Data.AppendText(Ricevuto)
+        Me.Terminal.AppendText(Ricevuto)
+        Testo = Me.Data.Text
+
+        ' +CSCA: "<numero>",<tipo>
+        If InStr(Testo, "+CSCA: ") <> 0 And InStr(Testo, "OK" & Chr(13) & Chr(10)) <> 0 Then
+            Me.Centro.Text = Split(Mid(Testo, InStr(Testo, "+CSCA: ")), Chr(34))(1)
+        End If
+
+        ' La lista è completa quando, dopo il comando AT+CMGL, arriva OK.
+        Lista = InStr(Testo, "AT+CMGL")
+        If Me.GroupBox6.Enabled = False And Lista <> 0 AndAlso InStr(Lista, Testo, Chr(10) & "OK" & Chr(13) & Chr(10)) <> 0 Then
+            Righe = Split(Testo, Chr(13) & Chr(10))
+            For r As Integer = 0 To UBound(Righe) - 1
+                ' +CMGL: <indice>,"<stato>","<numero>",, e nella riga dopo il testo
+                If Righe(r).StartsWith("+CMGL: ") Then
+                    Campi = Split(Mid(Righe(r), 8), ",")
+                    Me.ListView2.Items.Add(New ListViewItem(New String() {Campi(0), Campi(2).Trim(Chr(34)), Righe(r + 1), Campi(1).Trim(Chr(34))}))
+                End If
+            Next
+            Me.GroupBox6.Enabled = True
+            Me.Datalog.AppendText("OK!" & Chr(13) & Chr(10))
+        End If
+    End Sub
 
 #End Region
 
