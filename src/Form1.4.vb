@@ -319,6 +319,9 @@ Partial Public Class Form1
         Me.Data.TabIndex = 51
         Me.Data.TabStop = False
         Me.Data.Text = ""
+        ' Data and Loggato are buffers that the worker threads write; without a window of their own
+        ' they never scroll, which under Mono's X11 driver can freeze a thread that is not the form's.
+        Me.Data.Visible = False
         '
         'Datalog
         '
@@ -585,6 +588,7 @@ Partial Public Class Form1
         Me.Loggato.Size = New System.Drawing.Size(168, 64)
         Me.Loggato.TabIndex = 56
         Me.Loggato.Text = ""
+        Me.Loggato.Visible = False
         '
         'MenuItem1
         '

@@ -530,4 +530,136 @@ Partial Public Class Form1
         thr.Name = "INSERIMENTO PIN"
         thr.Start()
     End Sub
+    ''' <summary>
+    ''' Port and speed: the item clicked becomes the only one checked in its menu, the one that
+    ''' Connetti_Click reads.
+    ''' </summary>
+    Private Sub Porta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click, MenuItem5.Click, MenuItem6.Click, MenuItem8.Click, MenuItem11.Click, MenuItem12.Click, MenuItem13.Click, MenuItem14.Click, MenuItem15.Click, MenuItem16.Click, MenuItem17.Click, MenuItem18.Click, MenuItem19.Click, MenuItem20.Click
+        For Each Voce As MenuItem In CType(sender, MenuItem).Parent.MenuItems
+            Voce.Checked = Voce Is sender
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The open line can't change: while the port is open, the port and speed items are disabled.
+    ''' Mono raises Popup, not Click, when such a submenu opens.
+    ''' </summary>
+    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click, MenuItem3.Click, MenuItem2.Popup, MenuItem3.Popup
+        For Each Voce As MenuItem In CType(sender, MenuItem).MenuItems
+            Voce.Enabled = Not RS232.PortOpen
+        Next
+    End Sub
+
+    Private Sub MenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem10.Click
+        Dim thr As New Thread(AddressOf salva1)
+        thr.Name = "SALVA"
+        thr.Start()
+    End Sub
+
+    Private Sub MenuItem22_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem22.Click
+        Dim Pagina As New PageSetupDialog
+        Pagina.Document = PrintDocument1
+        Pagina.ShowDialog()
+    End Sub
+
+    ''' <summary>
+    ''' stampa1 waits for the SMS list, which comes back on the form's thread, so it runs on its own.
+    ''' </summary>
+    Private Sub MenuItem23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem23.Click
+        Dim thr As New Thread(AddressOf stampa1)
+        thr.Name = "ANTEPRIMA"
+        thr.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Prints the report that Print Preview or Save last built in Loggato.
+    ''' </summary>
+    Private Sub MenuItem24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem24.Click
+        If PrintDialog1.ShowDialog() = DialogResult.OK Then PrintDocument1.Print()
+    End Sub
+
+    ''' <summary>
+    ''' The page shows the report in Loggato, its lines one under the other.
+    ''' </summary>
+    Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        stam1 = Loggato.Text
+        e.Graphics.DrawString(stam1, New Font("Courier New", 10), Brushes.Black, e.MarginBounds.Left, e.MarginBounds.Top)
+    End Sub
+
+    Private Sub MenuItem26_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem26.Click
+        Me.Close()
+    End Sub
+
+    Private Sub MenuItem28_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem28.Click
+        MessageBox.Show(Me.Text, MenuItem28.Text)
+    End Sub
+
+    Private Sub MenuItem30_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem30.Click
+        Form4.ShowDialog()
+    End Sub
+
+    ''' <summary>
+    ''' Enter sends the line just typed to the phone; its answer comes back into Terminal with Timer1.
+    ''' </summary>
+    Private Sub Terminal_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Terminal.KeyPress
+        If e.KeyChar = Chr(13) Then
+            RS232.Output = Mid(Terminal.Text, InStrRev(Terminal.Text, Chr(10)) + 1) & vbCr & vbLf
+        End If
+    End Sub
+    ''' <summary>
+    ''' The system password takes digits and backspace; a letter shows the tip the P-fields show.
+    ''' </summary>
+    Private Sub PS1_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles PS1.KeyPress
+        If Not Char.IsDigit(e.KeyChar) And e.KeyChar <> Chr(8) Then
+            e.Handled = True
+        End If
+        If Char.IsLetter(e.KeyChar) Then
+            BallonTip.ShowEditTip(PS1, Msg.GetString("Msg18"), Msg.GetString("Msg19") & vbCrLf & Msg.GetString("Msg21"), BallonTip.BallonTipIcons.Critical)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The SMS number takes digits, a + at its start, and backspace.
+    ''' </summary>
+    Private Sub Numero_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Numero.KeyPress
+        If e.KeyChar = "+" And Numero.SelectionStart = 0 And InStr(Numero.Text, "+") = 0 Then
+        ElseIf Not Char.IsDigit(e.KeyChar) And e.KeyChar <> Chr(8) Then
+            e.Handled = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Caratteri counts the text as it is once this key is in (160 at most) or the deletion done.
+    ''' </summary>
+    Private Sub Messaggio_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Messaggio.KeyPress
+        If e.KeyChar = Chr(8) Then
+            Caratteri.Text = Messaggio.TextLength - IIf(Messaggio.SelectionLength > 0, Messaggio.SelectionLength, IIf(Messaggio.SelectionStart > 0, 1, 0))
+        ElseIf Not Char.IsControl(e.KeyChar) Then
+            Caratteri.Text = Math.Min(Messaggio.TextLength - Messaggio.SelectionLength + 1, Messaggio.MaxLength)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Accept: the number typed in CSCA becomes the phone's SMS centre, and servizi shows it in Centro.
+    ''' </summary>
+    Private Sub CSButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CSButton.Click
+        If CSCA.TextLength = 0 Then Exit Sub
+        RS232.Output = "AT+CSCA=" & Chr(34) & CSCA.Text & Chr(34) & vbCr & vbLf
+        Dim thr As New Thread(AddressOf servizi)
+        thr.Name = "CENTRO SMS"
+        thr.Start()
+    End Sub
+
+    ''' <summary>
+    ''' A message picked in the list is loaded to be modified: Save replaces message n, Cancel goes
+    ''' back to a new message.
+    ''' </summary>
+    Private Sub ListView2_ItemActivate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView2.ItemActivate
+        Numero.Text = ListView2.SelectedItems(0).SubItems(1).Text
+        Messaggio.Text = ListView2.SelectedItems(0).SubItems(2).Text
+        Caratteri.Text = Messaggio.TextLength
+        Posizione.SelectedIndex = ListView2.SelectedItems(0).Text
+        Button2.Text = "Modify"
+        Reset.Enabled = True
+    End Sub
 End Class

@@ -131,8 +131,9 @@ Partial Public Class Form1
             ' Chr(26) is Ctrl-Z, which ends the message body in text mode. Without it the device
             ' keeps waiting for more text.
             Me.RS232.Output = (Me.Messaggio.Text & Chr(26))
-            Me.Datalog.AppendText("OK!" & Chr(13) & Chr(10))
-            Me.Datalog.AppendText(Msg.GetString("Msg22"))
+            ' Datalog is written on the form's thread: scrolling it from this one can freeze Mono's X11 driver.
+            Me.Invoke(New Action(Of String)(AddressOf Me.Datalog.AppendText), "OK!" & Chr(13) & Chr(10))
+            Me.Invoke(New Action(Of String)(AddressOf Me.Datalog.AppendText), Msg.GetString("Msg22"))
             ListaSMS()
         End If
     End Sub
@@ -181,7 +182,7 @@ Partial Public Class Form1
         Me.MenuItem23.Enabled = True
         Me.MenuItem24.Enabled = True
 
-        Me.Datalog.AppendText("OK!" & Chr(13) & Chr(10))
+        Me.Invoke(New Action(Of String)(AddressOf Me.Datalog.AppendText), "OK!" & Chr(13) & Chr(10))
         ListaSMS()
     End Sub
 
@@ -349,7 +350,7 @@ Partial Public Class Form1
             Me.ListView2.Items.Clear()
             ' The ALL filter returns read, unread, sent and unsent messages together.
             Me.RS232.Output = ("AT+CMGL=" & Chr(34) & "ALL" & Chr(34) & Chr(13) & Chr(10)) ' Condizione ALL, come richiesto dal protocollo.
-            Me.Datalog.AppendText(Msg.GetString("Msg22"))
+            Me.Invoke(New Action(Of String)(AddressOf Me.Datalog.AppendText), Msg.GetString("Msg22"))
 
             Dim y As Integer
 
@@ -442,7 +443,7 @@ splash:
             Me.Data.Clear() ' in particolare azzeriamo la txt char che è centrale nella elaborazione SMS
             Me.ListView2.Items.Clear()
             Me.RS232.Output = ("AT+CMGL=" & Chr(34) & "ALL" & Chr(34) & Chr(13) & Chr(10)) ' Condizione ALL, come richiesto dal protocollo.
-            Me.Datalog.AppendText(Msg.GetString("Msg22"))
+            Me.Invoke(New Action(Of String)(AddressOf Me.Datalog.AppendText), Msg.GetString("Msg22"))
 
             Dim y As Integer
 
@@ -865,7 +866,7 @@ splash:
             End If
         Next
         Me.GroupBox2.Enabled = True
-        Me.Datalog.AppendText("OK!" & Chr(13) & Chr(10))
+        Me.Invoke(New Action(Of String)(AddressOf Me.Datalog.AppendText), "OK!" & Chr(13) & Chr(10))
     End Sub
 
     ''' <summary>

@@ -10,8 +10,9 @@ Public Class Form2
     Friend WithEvents info As System.Windows.Forms.Label
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents Timer1 As System.Windows.Forms.Timer
-    Private components As System.ComponentModel.IContainer
+    ' PINPUK starts Timer1 from its own thread, where a Windows Forms timer would never tick; this
+    ' timer runs anywhere and hands its ticks to the form's thread.
+    Friend WithEvents Timer1 As System.Timers.Timer
     ' Ticks of Timer1 while the phone's answer is awaited; at 200 the wait ends.
     Public i As Integer
 
@@ -21,14 +22,13 @@ Public Class Form2
     End Sub
 
     Private Sub InitializeComponent()
-        Me.components = New System.ComponentModel.Container
         Me.Label1 = New System.Windows.Forms.Label
         Me.PIN = New System.Windows.Forms.TextBox
         Me.Label2 = New System.Windows.Forms.Label
         Me.PUK = New System.Windows.Forms.TextBox
         Me.Button1 = New System.Windows.Forms.Button
         Me.info = New System.Windows.Forms.Label
-        Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
+        Me.Timer1 = New System.Timers.Timer
         Me.SuspendLayout()
         Me.Label1.Location = New System.Drawing.Point(12, 15)
         Me.Label1.Size = New System.Drawing.Size(60, 16)
@@ -54,6 +54,7 @@ Public Class Form2
         Me.info.Location = New System.Drawing.Point(12, 72)
         Me.info.Size = New System.Drawing.Size(238, 32)
         Me.Timer1.Interval = 100
+        Me.Timer1.SynchronizingObject = Me
         Me.AcceptButton = Me.Button1
         Me.ClientSize = New System.Drawing.Size(262, 110)
         Me.Controls.Add(Me.Label1)
@@ -72,7 +73,7 @@ Public Class Form2
     End Sub
 
     ' Button1 stays disabled while the phone is answering; at the end of the wait it is enabled again.
-    Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+    Private Sub Timer1_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles Timer1.Elapsed
         i = i + 1
         If i >= 200 Then
             Timer1.Enabled = False
