@@ -575,6 +575,8 @@ Partial Public Class Form1
     ''' Prints the report that Print Preview or Save last built in Loggato.
     ''' </summary>
     Private Sub MenuItem24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem24.Click
+        ' Mono's preview leaves its own preview controller on the document: printing goes to the printer again.
+        PrintDocument1.PrintController = New System.Drawing.Printing.StandardPrintController
         If PrintDialog1.ShowDialog() = DialogResult.OK Then PrintDocument1.Print()
     End Sub
 
