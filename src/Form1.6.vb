@@ -894,10 +894,13 @@ splash:
     ''' and enables GroupBox6 again.
     ''' </summary>
     Private Sub ListaSMS()
-        Me.Posizione.SelectedIndex = 0
-        Me.GroupBox6.Enabled = False
-        Me.Data.Clear()
-        Me.ListView2.Items.Clear()
+        ' Its callers are worker threads: the lists are reset on the form's thread, as Datalog is written.
+        Me.Invoke(New MethodInvoker(Sub()
+                                        Me.Posizione.SelectedIndex = 0
+                                        Me.GroupBox6.Enabled = False
+                                        Me.Data.Clear()
+                                        Me.ListView2.Items.Clear()
+                                    End Sub))
         Me.RS232.Output = ("AT+CMGL=" & Chr(34) & "ALL" & Chr(34) & Chr(13) & Chr(10))
     End Sub
 

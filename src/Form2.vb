@@ -7,6 +7,8 @@ Public Class Form2
     Friend WithEvents PIN As System.Windows.Forms.TextBox
     Friend WithEvents PUK As System.Windows.Forms.TextBox
     Friend WithEvents Button1 As System.Windows.Forms.Button
+    ' Closes the window: once the code is accepted, the connection goes on.
+    Friend WithEvents Button2 As System.Windows.Forms.Button
     Friend WithEvents info As System.Windows.Forms.Label
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
@@ -27,6 +29,7 @@ Public Class Form2
         Me.Label2 = New System.Windows.Forms.Label
         Me.PUK = New System.Windows.Forms.TextBox
         Me.Button1 = New System.Windows.Forms.Button
+        Me.Button2 = New System.Windows.Forms.Button
         Me.info = New System.Windows.Forms.Label
         Me.Timer1 = New System.Timers.Timer
         Me.SuspendLayout()
@@ -51,17 +54,24 @@ Public Class Form2
         Me.Button1.Size = New System.Drawing.Size(60, 50)
         Me.Button1.TabIndex = 2
         Me.Button1.Text = "OK"
+        Me.Button2.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Button2.Location = New System.Drawing.Point(190, 72)
+        Me.Button2.Size = New System.Drawing.Size(60, 24)
+        Me.Button2.TabIndex = 3
+        Me.Button2.Text = "Close"
         Me.info.Location = New System.Drawing.Point(12, 72)
-        Me.info.Size = New System.Drawing.Size(238, 32)
+        Me.info.Size = New System.Drawing.Size(170, 32)
         Me.Timer1.Interval = 100
         Me.Timer1.SynchronizingObject = Me
         Me.AcceptButton = Me.Button1
+        Me.CancelButton = Me.Button2
         Me.ClientSize = New System.Drawing.Size(262, 110)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.PIN)
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.PUK)
         Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.Button2)
         Me.Controls.Add(Me.info)
         Me.Font = New System.Drawing.Font("Verdana", 8.25!)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog

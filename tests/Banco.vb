@@ -111,7 +111,7 @@ Public Class Banco
     Public Sub Dispose() Implements IDisposable.Dispose
         ' The workers' last steps write to the form: closing under them upsets Mono's X11 driver.
         Thread.Sleep(1500)
-        If Form IsNot Nothing AndAlso Ui.IsAlive Then Su(Sub() Form.Close())
+        If Form IsNot Nothing AndAlso Form.IsHandleCreated AndAlso Ui.IsAlive Then Su(Sub() Form.Close())
         Ui.Join(10000)
         If Telefono IsNot Nothing AndAlso Not Telefono.HasExited Then Telefono.Kill()
     End Sub

@@ -56,7 +56,7 @@ Public Class Collegamento
             b.Su(Sub() Form2.PIN.Text = "1234", Form2)
             b.Su(Sub() Form2.Button1.PerformClick(), Form2)
             b.Attendi(Function() Form2.info.Text = Banco.Testo("Msg42"), "Msg42")
-            b.Su(Sub() Form2.Close(), Form2)
+            b.Su(Sub() Form2.Button2.PerformClick(), Form2)
             b.Attendi(Function() b.Form.Status1.Text = Banco.Testo("Msg5") & " ---->" And b.Form.GroupBox6.Enabled, "the connected state")
             Assert.Equal("RETE GSM", b.Leggi(Function() b.Form.Gest.Text))
         End Using

@@ -87,7 +87,7 @@ Public Class Menu
                      CType(b.Campo("fileNameComboBox", b.Form.SaveFileDialog1), ComboBox).Text = File
                      CType(b.Campo("openSaveButton", b.Form.SaveFileDialog1), Button).PerformClick()
                  End Sub, Dialogo)
-            b.Attendi(Function() IO.File.Exists(File), "the saved report")
+            b.Attendi(Function() IO.File.Exists(File) And Not Dialogo.Visible, "the saved report")
         End Using
         Dim Rapporto As String = IO.File.ReadAllText(File)
         IO.File.Delete(File)
