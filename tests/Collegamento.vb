@@ -61,4 +61,36 @@ Public Class Collegamento
             Assert.Equal("RETE GSM", b.Leggi(Function() b.Form.Gest.Text))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub Tre_PIN_errati_poi_PUK()
+        Using b As New Banco(Pin:="1234")
+            Dim Form2 As Progetto1.Form2 = b.Campo("Form2")
+            b.Su(Sub() b.Form.Connetti.PerformClick())
+            b.Attendi(Function() Form2.Visible, "Form2")
+            For t As Integer = 1 To 3
+                b.Su(Sub()
+                         Form2.info.Text = ""
+                         Form2.PIN.Text = "0000"
+                         Form2.Button1.PerformClick()
+                     End Sub, Form2)
+                b.Attendi(Function() Form2.info.Text = Banco.Testo("Msg43") And Form2.Button1.Enabled, "Msg43")
+            Next
+            ' Closed with the SIM still locked, the connection ends and can be tried again.
+            b.Su(Sub() Form2.Button2.PerformClick(), Form2)
+            b.Attendi(Function() b.Form.Connetti.Enabled, "Connect enabled again")
+            Assert.Equal(Banco.Testo("Msg1"), b.Leggi(Function() b.Form.Status2.Text))
+            b.Su(Sub() b.Form.Connetti.PerformClick())
+            b.Attendi(Function() Form2.Visible, "Form2 again")
+            Assert.True(b.Leggi(Function() Form2.PUK.Enabled, Form2))
+            b.Su(Sub()
+                     Form2.PUK.Text = "12345678"
+                     Form2.PIN.Text = "5678"
+                     Form2.Button1.PerformClick()
+                 End Sub, Form2)
+            b.Attendi(Function() Form2.info.Text = Banco.Testo("Msg42"), "Msg42")
+            b.Su(Sub() Form2.Button2.PerformClick(), Form2)
+            b.Attendi(Function() b.Form.Status1.Text = Banco.Testo("Msg5") & " ---->" And b.Form.GroupBox6.Enabled, "the connected state")
+        End Using
+    End Sub
 End Class

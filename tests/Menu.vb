@@ -112,13 +112,20 @@ Public Class Menu
     End Sub
 
     <Fact>
-    Public Sub Informazioni_e_Esci()
+    Public Sub Informazioni_nomina_programma_e_versione()
         Using b As New Banco(SenzaTelefono:=True)
             b.Form.BeginInvoke(New MethodInvoker(Sub() b.Form.MenuItem28.PerformClick()))
             b.Attendi(Function() Application.OpenForms.Cast(Of Form).Any(Function(f) f.Text = "About"), "the About box")
             Dim Informazioni As Form = b.Leggi(Function() Application.OpenForms.Cast(Of Form).First(Function(f) f.Text = "About"))
             Assert.Equal(b.Leggi(Function() b.Form.Text), b.Campo("msgbox_text", Informazioni))
             b.Su(Sub() Informazioni.Close())
+            b.Attendi(Function() Not Application.OpenForms.Cast(Of Form).Any(Function(f) f.Text = "About"), "the About box closed")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Esci_chiude_il_programma()
+        Using b As New Banco(SenzaTelefono:=True)
             b.Su(Sub() b.Form.MenuItem26.PerformClick())
             Assert.True(b.Chiuso)
         End Using
