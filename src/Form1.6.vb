@@ -35,6 +35,8 @@ Partial Public Class Form1
         If InStr(Comando("AT+CPIN?"), "SIM PIN") <> 0 Or InStr(Me.Data.Text, "SIM PUK") <> 0 Then
             Me.Form2.PUK.Enabled = InStr(Me.Data.Text, "SIM PUK") <> 0
             Me.Form2.ShowDialog()
+            ' Come in servizi, si lascia arrivare la risposta ad AT+CLCK, mandato da PINPUK.
+            System.Threading.Thread.Sleep(500)
         End If
         ' Senza risposta, o con la SIM ancora bloccata, la porta viene chiusa.
         If InStr(Comando("AT+CPIN?"), "READY") = 0 Then
