@@ -98,8 +98,20 @@ Public Class Banco
     ' Connection -> Connect to device, until the phone's data, phonebook and SMS list are in.
     Public Sub Connetti()
         Su(Sub() Form.Connetti.PerformClick())
+        AttendiConnessione()
+    End Sub
+
+    Public Sub AttendiConnessione()
         Attendi(Function() Form.Status1.Text = Testo("Msg5") & " ---->" And Form.GroupBox6.Enabled, "the connected state")
     End Sub
+
+    ' Connection -> Connect to device on a SIM that asks for its code, until Form2 shows.
+    Public Function ConnettiConPin() As Progetto1.Form2
+        Dim Form2 As Progetto1.Form2 = Campo("Form2")
+        Su(Sub() Form.Connetti.PerformClick())
+        Attendi(Function() Form2.Visible, "Form2")
+        Return Form2
+    End Function
 
     ' A key typed into a text box, as the keyboard delivers it; True when the box takes it.
     Public Function Digita(ByVal Casella As TextBox, ByVal Tasto As Char) As Boolean

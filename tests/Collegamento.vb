@@ -40,9 +40,7 @@ Public Class Collegamento
     <Fact>
     Public Sub Pin_errato_poi_giusto()
         Using b As New Banco(Pin:="1234")
-            Dim Form2 As Progetto1.Form2 = b.Campo("Form2")
-            b.Su(Sub() b.Form.Connetti.PerformClick())
-            b.Attendi(Function() Form2.Visible, "Form2")
+            Dim Form2 As Progetto1.Form2 = b.ConnettiConPin()
             Assert.False(b.Leggi(Function() Form2.PUK.Enabled, Form2))
             ' A short PIN is not sent: the button stays ready and the SIM still waits.
             b.Su(Sub() Form2.PIN.Text = "12", Form2)
@@ -57,7 +55,7 @@ Public Class Collegamento
             b.Su(Sub() Form2.Button1.PerformClick(), Form2)
             b.Attendi(Function() Form2.info.Text = Banco.Testo("Msg42"), "Msg42")
             b.Su(Sub() Form2.Button2.PerformClick(), Form2)
-            b.Attendi(Function() b.Form.Status1.Text = Banco.Testo("Msg5") & " ---->" And b.Form.GroupBox6.Enabled, "the connected state")
+            b.AttendiConnessione()
             Assert.Equal("RETE GSM", b.Leggi(Function() b.Form.Gest.Text))
         End Using
     End Sub
@@ -65,9 +63,7 @@ Public Class Collegamento
     <Fact>
     Public Sub Tre_PIN_errati_poi_PUK()
         Using b As New Banco(Pin:="1234")
-            Dim Form2 As Progetto1.Form2 = b.Campo("Form2")
-            b.Su(Sub() b.Form.Connetti.PerformClick())
-            b.Attendi(Function() Form2.Visible, "Form2")
+            Dim Form2 As Progetto1.Form2 = b.ConnettiConPin()
             For t As Integer = 1 To 3
                 b.Su(Sub()
                          Form2.info.Text = ""
@@ -90,7 +86,7 @@ Public Class Collegamento
                  End Sub, Form2)
             b.Attendi(Function() Form2.info.Text = Banco.Testo("Msg42"), "Msg42")
             b.Su(Sub() Form2.Button2.PerformClick(), Form2)
-            b.Attendi(Function() b.Form.Status1.Text = Banco.Testo("Msg5") & " ---->" And b.Form.GroupBox6.Enabled, "the connected state")
+            b.AttendiConnessione()
         End Using
     End Sub
 End Class
