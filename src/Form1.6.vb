@@ -367,9 +367,10 @@ splash:
                 GoTo splash
             End If
 
-            ' The preview opens only after the wait above has ended.
+            ' The preview opens only after the wait above has ended, on the form's thread: under Mono a
+            ' dialog shown from this thread draws no page the second time.
             Me.PrintPreviewDialog1.Document = PrintDocument1
-            Me.PrintPreviewDialog1.ShowDialog()
+            Me.Invoke(New Func(Of DialogResult)(AddressOf Me.PrintPreviewDialog1.ShowDialog))
 
         Catch ep As Exception
         End Try

@@ -48,6 +48,7 @@ Public Class Banco
                             Application.Run(Form)
                         End Sub)
         Ui.SetApartmentState(ApartmentState.STA)
+        Ui.IsBackground = True
         Ui.Start()
         Assert.True(Aperto.WaitOne(30000), "Form1 did not open")
     End Sub
@@ -56,13 +57,20 @@ Public Class Banco
         Return Msg.GetString(Chiave)
     End Function
 
-    ' Runs on the thread of the form that owns Finestra (Form1 when not given).
+    ' Runs on the thread of the form that owns Finestra (Form1 when not given). A window that does
+    ' not answer within a minute fails the test.
     Public Sub Su(ByVal Azione As Action, Optional ByVal Finestra As Control = Nothing)
-        Call If(Finestra, Form).Invoke(Azione)
+        Sulla(If(Finestra, Form), Azione)
     End Sub
 
     Public Function Leggi(Of T)(ByVal Funzione As Func(Of T), Optional ByVal Finestra As Control = Nothing) As T
-        Return CType(If(Finestra, Form).Invoke(Funzione), T)
+        Return CType(Sulla(If(Finestra, Form), Funzione), T)
+    End Function
+
+    Private Function Sulla(ByVal Finestra As Control, ByVal Azione As [Delegate]) As Object
+        Dim Chiamata As IAsyncResult = Finestra.BeginInvoke(Azione)
+        Assert.True(Chiamata.AsyncWaitHandle.WaitOne(60000), "the window does not answer")
+        Return Finestra.EndInvoke(Chiamata)
     End Function
 
     ' A private field of Form1 (such as Form2), or of another object (such as a dialog's form).
@@ -123,7 +131,7 @@ Public Class Banco
     Public Sub Dispose() Implements IDisposable.Dispose
         ' The workers' last steps write to the form: closing under them upsets Mono's X11 driver.
         Thread.Sleep(1500)
-        If Form IsNot Nothing AndAlso Form.IsHandleCreated AndAlso Ui.IsAlive Then Su(Sub() Form.Close())
+        If Form IsNot Nothing AndAlso Form.IsHandleCreated AndAlso Ui.IsAlive Then Form.BeginInvoke(New MethodInvoker(AddressOf Form.Close))
         Ui.Join(10000)
         If Telefono IsNot Nothing AndAlso Not Telefono.HasExited Then Telefono.Kill()
     End Sub

@@ -1,5 +1,4 @@
 Imports System.Drawing
-Imports System.Drawing.Printing
 
 Public Class Menu
 
@@ -35,28 +34,32 @@ Public Class Menu
     End Sub
 
     <Fact>
-    Public Sub Anteprima_mostra_il_rapporto()
+    Public Sub Anteprima_mostra_il_rapporto_ogni_volta()
         Using b As New Banco()
             Dati(b)
-            b.Su(Sub() b.Form.MenuItem23.PerformClick())
-            b.Attendi(Function() b.Form.PrintPreviewDialog1.Visible, "the print preview")
-            b.Su(Sub() b.Form.PrintPreviewDialog1.Close(), b.Form.PrintPreviewDialog1)
+            Dim Controllo As PrintPreviewControl = b.Campo("print_preview", b.Form.PrintPreviewDialog1)
+            Dim Disegnata As Func(Of Image) = Function() CType(b.Campo("image_cache", Controllo), Image())?(0)
+            Dim Ultima As Image = Nothing
+            For Volta As Integer = 1 To 2
+                b.Su(Sub() b.Form.MenuItem23.PerformClick())
+                b.Attendi(Function() b.Form.PrintPreviewDialog1.Visible, "the print preview")
+                ' The page the dialog itself drew on screen this time, from PrintPage, and it is not blank.
+                Dim Prima As Image = Ultima
+                b.Attendi(Function() Disegnata() IsNot Nothing AndAlso Disegnata() IsNot Prima, "a page drawn in the preview, time " & Volta)
+                Ultima = Disegnata()
+                Dim Pagina As Bitmap = b.Leggi(Function() New Bitmap(Ultima))
+                Dim Scuri As Integer = 0
+                For x As Integer = 0 To Pagina.Width - 1
+                    For y As Integer = 0 To Pagina.Height - 1
+                        If Pagina.GetPixel(x, y).GetBrightness() < 0.9 Then Scuri += 1
+                    Next
+                Next
+                Assert.True(Scuri > 50, "a blank page, time " & Volta)
+                b.Su(Sub() b.Form.PrintPreviewDialog1.Close(), b.Form.PrintPreviewDialog1)
+                b.Attendi(Function() Not b.Form.PrintPreviewDialog1.Visible, "the preview closed")
+            Next
             Assert.Contains("Firmware   = REVISION 01.00", b.Leggi(Function() b.Form.Loggato.Text))
             Assert.Contains(Banco.Testo("Msg62") & "2468", b.Leggi(Function() b.Form.Loggato.Text))
-            ' The page the preview shows is drawn by PrintPage, and it is not blank.
-            Dim Pagina As Bitmap = b.Leggi(Function()
-                                               Dim Anteprima As New PreviewPrintController
-                                               b.Form.PrintDocument1.PrintController = Anteprima
-                                               b.Form.PrintDocument1.Print()
-                                               Return New Bitmap(Anteprima.GetPreviewPageInfo()(0).Image)
-                                           End Function)
-            Dim Scuri As Integer
-            For x As Integer = 0 To Pagina.Width - 1 Step 2
-                For y As Integer = 0 To Pagina.Height - 1 Step 2
-                    If Pagina.GetPixel(x, y).GetBrightness() < 0.5 Then Scuri += 1
-                Next
-            Next
-            Assert.True(Scuri > 200, "a blank page")
         End Using
     End Sub
 
@@ -102,12 +105,16 @@ Public Class Menu
         Using b As New Banco()
             b.Connetti()
             Dim Form4 As Progetto1.Form4 = b.Campo("Form4")
-            b.Form.BeginInvoke(New MethodInvoker(Sub() b.Form.MenuItem30.PerformClick()))
+            Dim Terminale As IAsyncResult = b.Form.BeginInvoke(New MethodInvoker(Sub() b.Form.MenuItem30.PerformClick()))
             b.Attendi(Function() Form4.Visible, "the terminal")
             b.Su(Sub() Form4.Terminal.AppendText("AT+CGSN"))
             Assert.True(b.Digita(Form4.Terminal, Chr(13)))
             b.Attendi(Function() Form4.Terminal.Text.Contains("350000000000001"), "the phone's answer in Terminal")
-            b.Su(Sub() Form4.Close())
+            ' Its Close button ends the dialog, and the main window answers again: File -> Exit.
+            b.Su(Sub() Form4.Button1.PerformClick(), Form4)
+            b.Attendi(Function() Terminale.IsCompleted And Not Form4.Visible, "the terminal closed")
+            b.Su(Sub() b.Form.MenuItem26.PerformClick())
+            Assert.True(b.Chiuso)
         End Using
     End Sub
 
