@@ -44,8 +44,7 @@ Public Class Menu
                 b.Su(Sub() b.Form.MenuItem23.PerformClick())
                 b.Attendi(Function() b.Form.PrintPreviewDialog1.Visible, "the print preview")
                 ' The page the dialog itself drew on screen this time, from PrintPage, and it is not blank.
-                Dim Prima As Image = Ultima
-                b.Attendi(Function() Disegnata() IsNot Nothing AndAlso Disegnata() IsNot Prima, "a page drawn in the preview, time " & Volta)
+                b.Attendi(Function() Disegnata() IsNot Nothing AndAlso Disegnata() IsNot Ultima, "a page drawn in the preview, time " & Volta)
                 Ultima = Disegnata()
                 Dim Pagina As Bitmap = b.Leggi(Function() New Bitmap(Ultima))
                 Dim Scuri As Integer = 0
