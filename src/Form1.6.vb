@@ -121,12 +121,9 @@ Partial Public Class Form1
         Me.ProgressBar2.Value = 0
         System.Threading.Thread.Sleep(600)
 
-        ' The command line goes out before the empty-text check, so it is sent even when Messaggio
-        ' is empty.
-        Me.RS232.Output = ("AT+CMGW=" & Me.Numero.Text & Chr(13) & Chr(10))
-
         ' Mettiamo un controllo per evitare che si possano inviare sms vuoti
         If Me.Messaggio.TextLength <> 0 Then
+            Me.RS232.Output = ("AT+CMGW=" & Me.Numero.Text & Chr(13) & Chr(10))
             ' The second wait gives the device time to answer the AT+CMGW line before the body is
             ' written.
             System.Threading.Thread.Sleep(1000)
@@ -135,9 +132,10 @@ Partial Public Class Form1
             Me.RS232.Output = (Me.Messaggio.Text & Chr(26))
             ' Datalog is written on the form's thread: scrolling it from this one can freeze Mono's X11 driver.
             Me.Invoke(New Action(Of String)(AddressOf Me.Datalog.AppendText), "OK!" & Chr(13) & Chr(10))
-            Me.Invoke(New Action(Of String)(AddressOf Me.Datalog.AppendText), Msg.GetString("Msg22"))
-            ListaSMS()
         End If
+        ' The list is read again even when the text was emptied meanwhile: it enables GroupBox6 again.
+        Me.Invoke(New Action(Of String)(AddressOf Me.Datalog.AppendText), Msg.GetString("Msg22"))
+        ListaSMS()
     End Sub
 
 #End Region
@@ -373,6 +371,7 @@ splash:
             Me.Invoke(New Func(Of DialogResult)(AddressOf Me.PrintPreviewDialog1.ShowDialog))
 
         Catch ep As Exception
+            Me.Invoke(New Action(Of String)(AddressOf Me.Datalog.AppendText), ep.Message & Chr(13) & Chr(10))
         End Try
     End Sub
 
@@ -488,6 +487,7 @@ splash:
             End With
 
         Catch edp As Exception
+            Me.Invoke(New Action(Of String)(AddressOf Me.Datalog.AppendText), edp.Message & Chr(13) & Chr(10))
         End Try
 
     End Sub

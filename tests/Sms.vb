@@ -34,6 +34,16 @@ Public Class Sms
                      b.Form.Button2.PerformClick()
                  End Sub)
             Assert.True(b.Leggi(Function() b.Form.GroupBox6.Enabled))
+            ' Text emptied while the send waits: no AT+CMGW goes out, so the phone is not left
+            ' waiting for a body, and the list comes back.
+            b.Su(Sub()
+                     b.Form.Messaggio.Text = "Vuoto dopo"
+                     b.Form.Button2.PerformClick()
+                     b.Form.Messaggio.Text = ""
+                 End Sub)
+            b.Attendi(Function() b.Form.GroupBox6.Enabled, "the SMS list", 10)
+            Scrivi(b, "+391234567", "Allarme ingresso 2")
+            Assert.Equal({"1|+391234567|Allarme ingresso 1|STO UNSENT", "2|+391234567|Allarme ingresso 2|STO UNSENT"}, Righe(b))
         End Using
     End Sub
 

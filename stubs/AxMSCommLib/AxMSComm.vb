@@ -41,6 +41,7 @@ Public Class AxMSComm
             Return ""
         End Get
         Set(ByVal value As Object)
+            If Linea Is Nothing Then Throw New InvalidOperationException("The port is not open.")
             Dim Dati() As Byte = Codifica.GetBytes(CStr(value))
             Linea.GetStream().Write(Dati, 0, Dati.Length)
         End Set
