@@ -2,6 +2,9 @@ Imports System.Threading
 Imports System.Drawing.Color
 Imports System.Drawing.Printing
 Imports System.ComponentModel
+Imports Microsoft.Win32.Registry
+Imports Microsoft.VisualBasic
+Imports System.Web.Mail
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
@@ -159,6 +162,8 @@ Partial Public Class Form1
     Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
     Friend WithEvents Loggato As System.Windows.Forms.TextBox
 
+#Region " Personal Variables Declarations "
+
     ''' <summary>
     ''' Each Form1 instance builds its own Form2, Form4 and BallonTip before its constructor body
     ''' runs, so these forms exist even if they are never shown.
@@ -175,6 +180,8 @@ Partial Public Class Form1
     Dim Segnale, Gestore, Firmware, IMEI, Produttore As String 'Per il cellulare attivo
     Dim stam1, stam2 As String
     Dim a As Integer = 50
+
+#End Region
 
     ''' <summary>
     ''' Dispose releases only what is added to this container. The field stays Nothing until it is
