@@ -91,7 +91,7 @@ Partial Public Class Form1
     ''' Steps the status text through four stages with 300 ms pauses, so the calling thread is held
     ''' for about 1.2 s in total.
     ''' </summary>
-    Private Sub demos(ByVal Messaggio As String)
+    Private Sub Avanzamento(ByVal Messaggio As String)
         Status1.Text = Messaggio + " -    "
         System.Threading.Thread.Sleep(300)
         Status1.Text = Messaggio + " --   "
@@ -239,9 +239,9 @@ Partial Public Class Form1
                 Datalog.AppendText(Msg.GetString("Msg24") & vbCr & vbLf)
                 Datalog.AppendText(Msg.GetString("Msg25"))
                 ListView1.Items.Clear()
-                Dim mm As New Thread(AddressOf Salva_Rubrica)
-                mm.Name = "SALVA RUBRICA"
-                mm.Start()
+                Dim thr As New Thread(AddressOf Salva_Rubrica)
+                thr.Name = "SALVA RUBRICA"
+                thr.Start()
             End If
 
         ElseIf ComboBox1.SelectedIndex = 1 Then
@@ -326,9 +326,9 @@ Partial Public Class Form1
                 Datalog.AppendText(Msg.GetString("Msg24") & vbCr & vbLf)
                 Datalog.AppendText(Msg.GetString("Msg25"))
                 ListView1.Items.Clear()
-                Dim mm As New Thread(AddressOf Salva_Rubrica)
-                mm.Name = "SALVA RUBRICA"
-                mm.Start()
+                Dim thr As New Thread(AddressOf Salva_Rubrica)
+                thr.Name = "SALVA RUBRICA"
+                thr.Start()
             End If
         ElseIf ComboBox1.SelectedIndex = 2 Then
             If P15.TextLength = 0 Then
@@ -452,9 +452,9 @@ Partial Public Class Form1
                 Datalog.AppendText(Msg.GetString("Msg24") & vbCr & vbLf)
                 Datalog.AppendText(Msg.GetString("Msg25"))
                 ListView1.Items.Clear()
-                Dim mm As New Thread(AddressOf Salva_Rubrica)
-                mm.Name = "SALVA RUBRICA"
-                mm.Start()
+                Dim thr As New Thread(AddressOf Salva_Rubrica)
+                thr.Name = "SALVA RUBRICA"
+                thr.Start()
             End If
         End If
 
@@ -584,8 +584,7 @@ Partial Public Class Form1
     ''' The page shows the report in Loggato, its lines one under the other.
     ''' </summary>
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
-        stam1 = Loggato.Text
-        e.Graphics.DrawString(stam1, New Font("Courier New", 10), Brushes.Black, e.MarginBounds.Left, e.MarginBounds.Top)
+        e.Graphics.DrawString(Loggato.Text, New Font("Courier New", 10), Brushes.Black, e.MarginBounds.Left, e.MarginBounds.Top)
     End Sub
 
     Private Sub MenuItem26_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem26.Click

@@ -30,7 +30,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub apriporta()
         Dim Operatore As String
-        demos(Msg.GetString("Msg3"))
+        Avanzamento(Msg.GetString("Msg3"))
         ' Form2 resta aperto finché l'utente non lo chiude; poi la SIM deve essere pronta.
         If InStr(Comando("AT+CPIN?"), "SIM PIN") <> 0 Or InStr(Me.Data.Text, "SIM PUK") <> 0 Then
             Me.Form2.PUK.Enabled = InStr(Me.Data.Text, "SIM PUK") <> 0
@@ -47,7 +47,7 @@ Partial Public Class Form1
             Exit Sub
         End If
 
-        demos(Msg.GetString("Msg4"))
+        Avanzamento(Msg.GetString("Msg4"))
         Comando("AT+CMGF=1")
         Me.Produttore = Valore("AT+CGMI")
         Me.Firmware = Valore("AT+CGMR")
@@ -69,7 +69,7 @@ Partial Public Class Form1
         servizi()
         Ricarica_Rubrica()
         ListaSMS()
-        demos(Msg.GetString("Msg5"))
+        Avanzamento(Msg.GetString("Msg5"))
     End Sub
 
     ''' <summary>
@@ -109,11 +109,11 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub Invia_SMS()
 
-        ' The bar maximum equals the number of sends so far. On the third send, a is 3 and the bar
-        ' runs 1 to 3 at 10 ms a step, about 30 ms before the 600 ms pause.
-        a = a + 1
-        Me.ProgressBar2.Maximum = a
-        For i As Integer = 1 To a
+        ' The bar gets one step more at each send, 51 steps the first time, at 10 ms a step, before
+        ' the 600 ms pause.
+        Passi = Passi + 1
+        Me.ProgressBar2.Maximum = Passi
+        For i As Integer = 1 To Passi
             Me.ProgressBar2.Value = i
             System.Threading.Thread.Sleep(10)
         Next
@@ -284,40 +284,40 @@ Partial Public Class Form1
     ''' reload to finish, then opens the print preview.
     ''' </summary>
     Private Sub stampa1()
-        Dim sp1 As String
-        Dim sp2 As String
-        Dim sp3 As String
-        Dim sp4 As String
+        Dim Password As String
+        Dim Ingressi As String
+        Dim Espansione1 As String
+        Dim Espansione2 As String
         ' Any exception ends the method without a message, and no preview is shown.
         Try
             ' Only item counts from 0 to 4 are handled. With five or more items no branch runs,
             ' the four values stay Nothing, and & turns them into empty text.
             If Me.ListView1.Items.Count = 0 Then
-                sp1 = ("")
-                sp2 = ("")
-                sp3 = ("")
-                sp4 = ("")
+                Password = ("")
+                Ingressi = ("")
+                Espansione1 = ("")
+                Espansione2 = ("")
             ElseIf Me.ListView1.Items.Count = 1 Then
                 ' SubItems(1) requires each item in ListView1 to have at least two columns.
-                sp1 = Me.ListView1.Items(0).SubItems(1).Text
-                sp2 = ("")
-                sp3 = ("")
-                sp4 = ("")
+                Password = Me.ListView1.Items(0).SubItems(1).Text
+                Ingressi = ("")
+                Espansione1 = ("")
+                Espansione2 = ("")
             ElseIf Me.ListView1.Items.Count = 2 Then
-                sp1 = Me.ListView1.Items(0).SubItems(1).Text
-                sp2 = Me.ListView1.Items(1).SubItems(1).Text
-                sp3 = ("")
-                sp4 = ("")
+                Password = Me.ListView1.Items(0).SubItems(1).Text
+                Ingressi = Me.ListView1.Items(1).SubItems(1).Text
+                Espansione1 = ("")
+                Espansione2 = ("")
             ElseIf Me.ListView1.Items.Count = 3 Then
-                sp1 = Me.ListView1.Items(0).SubItems(1).Text
-                sp2 = Me.ListView1.Items(1).SubItems(1).Text
-                sp3 = Me.ListView1.Items(2).SubItems(1).Text
-                sp4 = ("")
+                Password = Me.ListView1.Items(0).SubItems(1).Text
+                Ingressi = Me.ListView1.Items(1).SubItems(1).Text
+                Espansione1 = Me.ListView1.Items(2).SubItems(1).Text
+                Espansione2 = ("")
             ElseIf Me.ListView1.Items.Count = 4 Then
-                sp1 = Me.ListView1.Items(0).SubItems(1).Text
-                sp2 = Me.ListView1.Items(1).SubItems(1).Text
-                sp3 = Me.ListView1.Items(2).SubItems(1).Text
-                sp4 = Me.ListView1.Items(3).SubItems(1).Text
+                Password = Me.ListView1.Items(0).SubItems(1).Text
+                Ingressi = Me.ListView1.Items(1).SubItems(1).Text
+                Espansione1 = Me.ListView1.Items(2).SubItems(1).Text
+                Espansione2 = Me.ListView1.Items(3).SubItems(1).Text
             End If
 
             Me.Loggato.Clear()
@@ -329,12 +329,12 @@ Partial Public Class Form1
             Me.Loggato.AppendText("Firmware   = " & Me.Firmware & Chr(13) & Chr(10))
             Me.Loggato.AppendText("Cod. IMEI  = " & Me.IMEI & Chr(13) & Chr(10))
             Me.Loggato.AppendText("*******************************************************" & Chr(13) & Chr(10))
-            Me.Loggato.AppendText(Msg.GetString("Msg62") & sp1 & Chr(13) & Chr(10))
+            Me.Loggato.AppendText(Msg.GetString("Msg62") & Password & Chr(13) & Chr(10))
             Me.Loggato.AppendText("---------------------------------------------" & Chr(13) & Chr(10))
-            Me.Loggato.AppendText(Msg.GetString("Msg63") & sp2 & Chr(13) & Chr(10))
+            Me.Loggato.AppendText(Msg.GetString("Msg63") & Ingressi & Chr(13) & Chr(10))
             Me.Loggato.AppendText("---------------------------------------------" & Chr(13) & Chr(10))
-            Me.Loggato.AppendText(Msg.GetString("Msg64") & sp3 & Chr(13) & Chr(10))
-            Me.Loggato.AppendText(Msg.GetString("Msg65") & sp4 & Chr(13) & Chr(10))
+            Me.Loggato.AppendText(Msg.GetString("Msg64") & Espansione1 & Chr(13) & Chr(10))
+            Me.Loggato.AppendText(Msg.GetString("Msg65") & Espansione2 & Chr(13) & Chr(10))
             Me.Loggato.AppendText("---------------------------------------------" & Chr(13) & Chr(10))
             Me.Loggato.AppendText("*******************************************************" & Chr(13) & Chr(10))
             Me.Loggato.AppendText(Msg.GetString("Msg66") & Chr(13) & Chr(10) & Chr(13) & Chr(10))
@@ -352,17 +352,14 @@ Partial Public Class Form1
             Me.RS232.Output = ("AT+CMGL=" & Chr(34) & "ALL" & Chr(34) & Chr(13) & Chr(10)) ' Condizione ALL, come richiesto dal protocollo.
             Me.Invoke(New Action(Of String)(AddressOf Me.Datalog.AppendText), Msg.GetString("Msg22"))
 
-            Dim y As Integer
-
 ' Busy wait, 100 ms per pass. It only ends once GroupBox6 is enabled again by whatever processes
 ' the listing; nothing here limits how long it waits.
-splash:
-            y = 1
+attesa:
             ' Qui resta in attesa, fin quando non è completo il ciclo, e GroupBox6 viene riabilitato.
             System.Threading.Thread.Sleep(100)
             If Me.GroupBox6.Enabled = True Then
             Else
-                GoTo splash
+                GoTo attesa
             End If
 
             ' The preview opens only after the wait above has ended, on the form's thread: under Mono a
@@ -370,8 +367,8 @@ splash:
             Me.PrintPreviewDialog1.Document = PrintDocument1
             Me.Invoke(New Func(Of DialogResult)(AddressOf Me.PrintPreviewDialog1.ShowDialog))
 
-        Catch ep As Exception
-            Me.Invoke(New Action(Of String)(AddressOf Me.Datalog.AppendText), ep.Message & Chr(13) & Chr(10))
+        Catch ex As Exception
+            Me.Invoke(New Action(Of String)(AddressOf Me.Datalog.AppendText), ex.Message & Chr(13) & Chr(10))
         End Try
     End Sub
 
@@ -385,38 +382,38 @@ splash:
     ''' </summary>
     Private Sub salva1()
 
-        Dim sp1 As String
-        Dim sp2 As String
-        Dim sp3 As String
-        Dim sp4 As String
+        Dim Password As String
+        Dim Ingressi As String
+        Dim Espansione1 As String
+        Dim Espansione2 As String
         Dim StreamWriter As StreamWriter
         Dim pathLog As String
         Try
             If Me.ListView1.Items.Count = 0 Then
-                sp1 = ("")
-                sp2 = ("")
-                sp3 = ("")
-                sp4 = ("")
+                Password = ("")
+                Ingressi = ("")
+                Espansione1 = ("")
+                Espansione2 = ("")
             ElseIf Me.ListView1.Items.Count = 1 Then
-                sp1 = Me.ListView1.Items(0).SubItems(1).Text
-                sp2 = ("")
-                sp3 = ("")
-                sp4 = ("")
+                Password = Me.ListView1.Items(0).SubItems(1).Text
+                Ingressi = ("")
+                Espansione1 = ("")
+                Espansione2 = ("")
             ElseIf Me.ListView1.Items.Count = 2 Then
-                sp1 = Me.ListView1.Items(0).SubItems(1).Text
-                sp2 = Me.ListView1.Items(1).SubItems(1).Text
-                sp3 = ("")
-                sp4 = ("")
+                Password = Me.ListView1.Items(0).SubItems(1).Text
+                Ingressi = Me.ListView1.Items(1).SubItems(1).Text
+                Espansione1 = ("")
+                Espansione2 = ("")
             ElseIf Me.ListView1.Items.Count = 3 Then
-                sp1 = Me.ListView1.Items(0).SubItems(1).Text
-                sp2 = Me.ListView1.Items(1).SubItems(1).Text
-                sp3 = Me.ListView1.Items(2).SubItems(1).Text
-                sp4 = ("")
+                Password = Me.ListView1.Items(0).SubItems(1).Text
+                Ingressi = Me.ListView1.Items(1).SubItems(1).Text
+                Espansione1 = Me.ListView1.Items(2).SubItems(1).Text
+                Espansione2 = ("")
             ElseIf Me.ListView1.Items.Count = 4 Then
-                sp1 = Me.ListView1.Items(0).SubItems(1).Text
-                sp2 = Me.ListView1.Items(1).SubItems(1).Text
-                sp3 = Me.ListView1.Items(2).SubItems(1).Text
-                sp4 = Me.ListView1.Items(3).SubItems(1).Text
+                Password = Me.ListView1.Items(0).SubItems(1).Text
+                Ingressi = Me.ListView1.Items(1).SubItems(1).Text
+                Espansione1 = Me.ListView1.Items(2).SubItems(1).Text
+                Espansione2 = Me.ListView1.Items(3).SubItems(1).Text
             End If
 
             Me.Loggato.Clear()
@@ -428,12 +425,12 @@ splash:
             Me.Loggato.AppendText("Firmware   = " & Me.Firmware & Chr(13) & Chr(10))
             Me.Loggato.AppendText("Cod. IMEI  = " & Me.IMEI & Chr(13) & Chr(10))
             Me.Loggato.AppendText("*******************************************************" & Chr(13) & Chr(10))
-            Me.Loggato.AppendText(Msg.GetString("Msg62") & sp1 & Chr(13) & Chr(10))
+            Me.Loggato.AppendText(Msg.GetString("Msg62") & Password & Chr(13) & Chr(10))
             Me.Loggato.AppendText("---------------------------------------------" & Chr(13) & Chr(10))
-            Me.Loggato.AppendText(Msg.GetString("Msg63") & sp2 & Chr(13) & Chr(10))
+            Me.Loggato.AppendText(Msg.GetString("Msg63") & Ingressi & Chr(13) & Chr(10))
             Me.Loggato.AppendText("---------------------------------------------" & Chr(13) & Chr(10))
-            Me.Loggato.AppendText(Msg.GetString("Msg64") & sp3 & Chr(13) & Chr(10))
-            Me.Loggato.AppendText(Msg.GetString("Msg65") & sp4 & Chr(13) & Chr(10))
+            Me.Loggato.AppendText(Msg.GetString("Msg64") & Espansione1 & Chr(13) & Chr(10))
+            Me.Loggato.AppendText(Msg.GetString("Msg65") & Espansione2 & Chr(13) & Chr(10))
             Me.Loggato.AppendText("---------------------------------------------" & Chr(13) & Chr(10))
             Me.Loggato.AppendText("*******************************************************" & Chr(13) & Chr(10))
             Me.Loggato.AppendText(Msg.GetString("Msg66") & Chr(13) & Chr(10) & Chr(13) & Chr(10))
@@ -447,15 +444,12 @@ splash:
             Me.RS232.Output = ("AT+CMGL=" & Chr(34) & "ALL" & Chr(34) & Chr(13) & Chr(10)) ' Condizione ALL, come richiesto dal protocollo.
             Me.Invoke(New Action(Of String)(AddressOf Me.Datalog.AppendText), Msg.GetString("Msg22"))
 
-            Dim y As Integer
-
-splash:
-            y = 1
+attesa:
             ' Qui resta in attesa, fin quando non è completo il ciclo, e GroupBox6 viene riabilitato.
             System.Threading.Thread.Sleep(100)
             If Me.GroupBox6.Enabled = True Then
             Else
-                GoTo splash
+                GoTo attesa
             End If
 
             ' Il dialog ci permetterà di scegliere la directory dove salvare il file.
@@ -486,8 +480,8 @@ splash:
                 End If
             End With
 
-        Catch edp As Exception
-            Me.Invoke(New Action(Of String)(AddressOf Me.Datalog.AppendText), edp.Message & Chr(13) & Chr(10))
+        Catch ex As Exception
+            Me.Invoke(New Action(Of String)(AddressOf Me.Datalog.AppendText), ex.Message & Chr(13) & Chr(10))
         End Try
 
     End Sub

@@ -178,8 +178,7 @@ Partial Public Class Form1
     ''' </summary>
     Dim Msg As System.Resources.ResourceManager = New System.Resources.ResourceManager("Progetto1.Italiano", System.Reflection.Assembly.GetCallingAssembly)
     Dim Segnale, Gestore, Firmware, IMEI, Produttore As String 'Per il cellulare attivo
-    Dim stam1, stam2 As String
-    Dim a As Integer = 50
+    Dim Passi As Integer = 50
 
 #End Region
 
