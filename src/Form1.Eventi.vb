@@ -183,7 +183,7 @@ Partial Public Class Form1
         Data.Clear()
         ' The phonebook command is written to the port before the reload thread is started.
         ' Chr(34) supplies the quotes, so the line sent is AT^SPBD="SM" followed by CR LF.
-        RS232.Output = "AT^SPBD=" & Chr(34) & "SM" & Chr(34) & vbCr & vbLf
+        RS232.Output = "AT^SPBD=" & Chr(34) & "SM" & Chr(34) & vbCrLf
 
         Dim thr As New Thread(AddressOf Ricarica_Rubrica)
         thr.Name = "RICARICA RUBRICA"
@@ -200,32 +200,32 @@ Partial Public Class Form1
             ' at the first failure.
             If P1.TextLength = 0 Then
                 BallonTip.ShowEditTip(P1, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg73") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P2.TextLength = 0 Then
                 BallonTip.ShowEditTip(P2, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg73") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P3.TextLength = 0 Then
                 BallonTip.ShowEditTip(P3, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg73") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P4.TextLength = 0 Then
                 BallonTip.ShowEditTip(P4, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg73") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P5.TextLength = 0 Then
                 BallonTip.ShowEditTip(P5, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg73") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P6.TextLength = 0 Then
                 BallonTip.ShowEditTip(P6, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg73") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If PS1.TextLength <> 4 Then
@@ -236,7 +236,7 @@ Partial Public Class Form1
             ' character. The empty-field checks above only show tips and do not stop the method.
             ' The save thread starts only from this line.
             If PS1.TextLength = 4 And P1.TextLength = 1 And P2.TextLength = 1 And P3.TextLength = 1 And P4.TextLength = 1 And P5.TextLength = 1 And P6.TextLength = 1 Then
-                Datalog.AppendText(Msg.GetString("Msg24") & vbCr & vbLf)
+                Datalog.AppendText(Msg.GetString("Msg24") & vbCrLf)
                 Datalog.AppendText(Msg.GetString("Msg25"))
                 ListView1.Items.Clear()
                 Dim thr As New Thread(AddressOf Salva_Rubrica)
@@ -247,73 +247,73 @@ Partial Public Class Form1
         ElseIf ComboBox1.SelectedIndex = 1 Then
             If P7.TextLength = 0 Then
                 BallonTip.ShowEditTip(P7, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg75") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P8.TextLength = 0 Then
                 BallonTip.ShowEditTip(P8, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg75") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P9.TextLength = 0 Then
                 BallonTip.ShowEditTip(P9, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg75") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P10.TextLength = 0 Then
                 BallonTip.ShowEditTip(P10, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg75") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P11.TextLength = 0 Then
                 BallonTip.ShowEditTip(P11, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg75") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P12.TextLength = 0 Then
                 BallonTip.ShowEditTip(P12, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg75") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P13.TextLength = 0 Then
                 BallonTip.ShowEditTip(P13, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg75") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P14.TextLength = 0 Then
                 BallonTip.ShowEditTip(P14, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg75") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
 
             If P1.TextLength = 0 Then
                 BallonTip.ShowEditTip(P1, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg73") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P2.TextLength = 0 Then
                 BallonTip.ShowEditTip(P2, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg73") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P3.TextLength = 0 Then
                 BallonTip.ShowEditTip(P3, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg73") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P4.TextLength = 0 Then
                 BallonTip.ShowEditTip(P4, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg73") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P5.TextLength = 0 Then
                 BallonTip.ShowEditTip(P5, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg73") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P6.TextLength = 0 Then
                 BallonTip.ShowEditTip(P6, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg73") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If PS1.TextLength <> 4 Then
@@ -323,7 +323,7 @@ Partial Public Class Form1
             ' Same rule as for index 0, extended to P7 to P14: every field must be exactly 1
             ' character and PS1 exactly 4.
             If PS1.TextLength = 4 And P1.TextLength = 1 And P2.TextLength = 1 And P3.TextLength = 1 And P4.TextLength = 1 And P5.TextLength = 1 And P6.TextLength = 1 And P7.TextLength = 1 And P8.TextLength = 1 And P9.TextLength = 1 And P10.TextLength = 1 And P11.TextLength = 1 And P12.TextLength = 1 And P13.TextLength = 1 And P14.TextLength = 1 Then
-                Datalog.AppendText(Msg.GetString("Msg24") & vbCr & vbLf)
+                Datalog.AppendText(Msg.GetString("Msg24") & vbCrLf)
                 Datalog.AppendText(Msg.GetString("Msg25"))
                 ListView1.Items.Clear()
                 Dim thr As New Thread(AddressOf Salva_Rubrica)
@@ -333,113 +333,113 @@ Partial Public Class Form1
         ElseIf ComboBox1.SelectedIndex = 2 Then
             If P15.TextLength = 0 Then
                 BallonTip.ShowEditTip(P15, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg76") & vbCr & vbLf &
+                                           Msg.GetString("Msg76") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P16.TextLength = 0 Then
                 BallonTip.ShowEditTip(P16, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg76") & vbCr & vbLf &
+                                           Msg.GetString("Msg76") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P17.TextLength = 0 Then
                 BallonTip.ShowEditTip(P17, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg76") & vbCr & vbLf &
+                                           Msg.GetString("Msg76") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P18.TextLength = 0 Then
                 BallonTip.ShowEditTip(P18, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg76") & vbCr & vbLf &
+                                           Msg.GetString("Msg76") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P19.TextLength = 0 Then
                 BallonTip.ShowEditTip(P19, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg76") & vbCr & vbLf &
+                                           Msg.GetString("Msg76") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P20.TextLength = 0 Then
                 BallonTip.ShowEditTip(P20, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg76") & vbCr & vbLf &
+                                           Msg.GetString("Msg76") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P21.TextLength = 0 Then
                 BallonTip.ShowEditTip(P21, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg76") & vbCr & vbLf &
+                                           Msg.GetString("Msg76") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P22.TextLength = 0 Then
                 BallonTip.ShowEditTip(P22, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg76") & vbCr & vbLf &
+                                           Msg.GetString("Msg76") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P7.TextLength = 0 Then
                 BallonTip.ShowEditTip(P7, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg75") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P8.TextLength = 0 Then
                 BallonTip.ShowEditTip(P8, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg75") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P9.TextLength = 0 Then
                 BallonTip.ShowEditTip(P9, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg75") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P10.TextLength = 0 Then
                 BallonTip.ShowEditTip(P10, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg75") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P11.TextLength = 0 Then
                 BallonTip.ShowEditTip(P11, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg75") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P12.TextLength = 0 Then
                 BallonTip.ShowEditTip(P12, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg75") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P13.TextLength = 0 Then
                 BallonTip.ShowEditTip(P13, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg75") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P14.TextLength = 0 Then
                 BallonTip.ShowEditTip(P14, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg75") & vbCr & vbLf &
+                                           Msg.GetString("Msg75") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
 
             If P1.TextLength = 0 Then
                 BallonTip.ShowEditTip(P1, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg73") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P2.TextLength = 0 Then
                 BallonTip.ShowEditTip(P2, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg73") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P3.TextLength = 0 Then
                 BallonTip.ShowEditTip(P3, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg73") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P4.TextLength = 0 Then
                 BallonTip.ShowEditTip(P4, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg73") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P5.TextLength = 0 Then
                 BallonTip.ShowEditTip(P5, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg73") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If P6.TextLength = 0 Then
                 BallonTip.ShowEditTip(P6, Msg.GetString("Msg18"),
-                                           Msg.GetString("Msg73") & vbCr & vbLf &
+                                           Msg.GetString("Msg73") & vbCrLf &
                                            Msg.GetString("Msg74"), BallonTip.BallonTipIcons.Critical)
             End If
             If PS1.TextLength <> 4 Then
@@ -449,7 +449,7 @@ Partial Public Class Form1
             ' For index 2, all of P1 to P22 must be exactly 1 character and PS1 exactly 4 before
             ' the save thread starts.
             If PS1.TextLength = 4 And P1.TextLength = 1 And P2.TextLength = 1 And P3.TextLength = 1 And P4.TextLength = 1 And P5.TextLength = 1 And P6.TextLength = 1 And P7.TextLength = 1 And P8.TextLength = 1 And P9.TextLength = 1 And P10.TextLength = 1 And P11.TextLength = 1 And P12.TextLength = 1 And P13.TextLength = 1 And P14.TextLength = 1 And P15.TextLength = 1 And P16.TextLength = 1 And P17.TextLength = 1 And P18.TextLength = 1 And P19.TextLength = 1 And P20.TextLength = 1 And P21.TextLength = 1 And P22.TextLength = 1 Then
-                Datalog.AppendText(Msg.GetString("Msg24") & vbCr & vbLf)
+                Datalog.AppendText(Msg.GetString("Msg24") & vbCrLf)
                 Datalog.AppendText(Msg.GetString("Msg25"))
                 ListView1.Items.Clear()
                 Dim thr As New Thread(AddressOf Salva_Rubrica)
@@ -482,7 +482,7 @@ Partial Public Class Form1
             ' Index 0 sends no delete. A higher index sends AT+CMGD with that index, for example
             ' "AT+CMGD=3", before the send thread starts.
             If Posizione.SelectedIndex > 0 Then
-                RS232.Output = "AT+CMGD=" & Posizione.SelectedIndex & vbCr & vbLf
+                RS232.Output = "AT+CMGD=" & Posizione.SelectedIndex & vbCrLf
             End If
             Dim thr As New Thread(AddressOf Invia_SMS)
             thr.Name = "TESTO SMS"
@@ -603,15 +603,15 @@ Partial Public Class Form1
     ''' Enter sends the line just typed to the phone; its answer comes back into Terminal with Timer1.
     ''' </summary>
     Private Sub Terminal_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Terminal.KeyPress
-        If e.KeyChar = Chr(13) Then
-            RS232.Output = Mid(Terminal.Text, InStrRev(Terminal.Text, Chr(10)) + 1) & vbCr & vbLf
+        If e.KeyChar = Chr(Keys.Enter) Then
+            RS232.Output = Mid(Terminal.Text, InStrRev(Terminal.Text, vbLf) + 1) & vbCrLf
         End If
     End Sub
     ''' <summary>
     ''' The system password takes digits and backspace; a letter shows the tip the P-fields show.
     ''' </summary>
     Private Sub PS1_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles PS1.KeyPress
-        If Not Char.IsDigit(e.KeyChar) And e.KeyChar <> Chr(8) Then
+        If Not Char.IsDigit(e.KeyChar) And e.KeyChar <> Chr(Keys.Back) Then
             e.Handled = True
         End If
         If Char.IsLetter(e.KeyChar) Then
@@ -624,7 +624,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub Numero_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Numero.KeyPress
         If e.KeyChar = "+" And Numero.SelectionStart = 0 And InStr(Numero.Text, "+") = 0 Then
-        ElseIf Not Char.IsDigit(e.KeyChar) And e.KeyChar <> Chr(8) Then
+        ElseIf Not Char.IsDigit(e.KeyChar) And e.KeyChar <> Chr(Keys.Back) Then
             e.Handled = True
         End If
     End Sub
@@ -633,7 +633,7 @@ Partial Public Class Form1
     ''' Caratteri counts the text as it is once this key is in (160 at most) or the deletion done.
     ''' </summary>
     Private Sub Messaggio_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Messaggio.KeyPress
-        If e.KeyChar = Chr(8) Then
+        If e.KeyChar = Chr(Keys.Back) Then
             Caratteri.Text = Messaggio.TextLength - IIf(Messaggio.SelectionLength > 0, Messaggio.SelectionLength, IIf(Messaggio.SelectionStart > 0, 1, 0))
         ElseIf Not Char.IsControl(e.KeyChar) Then
             Caratteri.Text = Math.Min(Messaggio.TextLength - Messaggio.SelectionLength + 1, Messaggio.MaxLength)
@@ -645,7 +645,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub CSButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CSButton.Click
         If CSCA.TextLength = 0 Then Exit Sub
-        RS232.Output = "AT+CSCA=" & Chr(34) & CSCA.Text & Chr(34) & vbCr & vbLf
+        RS232.Output = "AT+CSCA=" & Chr(34) & CSCA.Text & Chr(34) & vbCrLf
         Dim thr As New Thread(AddressOf servizi)
         thr.Name = "CENTRO SMS"
         thr.Start()

@@ -77,10 +77,10 @@ Partial Public Class Form1
     ''' </summary>
     Private Function Comando(ByVal Testo As String) As String
         Me.Data.Clear()
-        Me.RS232.Output = (Testo & Chr(13) & Chr(10))
+        Me.RS232.Output = (Testo & vbCrLf)
         For t As Integer = 1 To 50
             System.Threading.Thread.Sleep(100)
-            If InStr(Me.Data.Text, "OK" & Chr(13) & Chr(10)) <> 0 Or InStr(Me.Data.Text, "ERROR") <> 0 Then Exit For
+            If InStr(Me.Data.Text, "OK" & vbCrLf) <> 0 Or InStr(Me.Data.Text, "ERROR") <> 0 Then Exit For
         Next
         Return Me.Data.Text
     End Function
@@ -89,7 +89,7 @@ Partial Public Class Form1
     ''' The value the phone gives for a command: its first answer line, without the "+XXX: " head.
     ''' </summary>
     Private Function Valore(ByVal Testo As String) As String
-        For Each Riga As String In Split(Comando(Testo), Chr(13) & Chr(10))
+        For Each Riga As String In Split(Comando(Testo), vbCrLf)
             If Riga = "ERROR" Or Riga = "OK" Then Exit For
             If Riga <> "" And Not Riga.ToUpper.StartsWith("AT") Then
                 If Riga.StartsWith("+") Then Riga = Mid(Riga, InStr(Riga, ":") + 1).Trim
@@ -123,7 +123,7 @@ Partial Public Class Form1
 
         ' Mettiamo un controllo per evitare che si possano inviare sms vuoti
         If Me.Messaggio.TextLength <> 0 Then
-            Me.RS232.Output = ("AT+CMGW=" & Me.Numero.Text & Chr(13) & Chr(10))
+            Me.RS232.Output = ("AT+CMGW=" & Me.Numero.Text & vbCrLf)
             ' The second wait gives the device time to answer the AT+CMGW line before the body is
             ' written.
             System.Threading.Thread.Sleep(1000)
@@ -131,7 +131,7 @@ Partial Public Class Form1
             ' keeps waiting for more text.
             Me.RS232.Output = (Me.Messaggio.Text & Chr(26))
             ' Datalog is written on the form's thread: scrolling it from this one can freeze Mono's X11 driver.
-            Me.Invoke(New Action(Of String)(AddressOf Me.Datalog.AppendText), "OK!" & Chr(13) & Chr(10))
+            Me.Invoke(New Action(Of String)(AddressOf Me.Datalog.AppendText), "OK!" & vbCrLf)
         End If
         ' The list is read again even when the text was emptied meanwhile: it enables GroupBox6 again.
         Me.Invoke(New Action(Of String)(AddressOf Me.Datalog.AppendText), Msg.GetString("Msg22"))
@@ -152,7 +152,7 @@ Partial Public Class Form1
         Me.ProgressBar2.Maximum = 51
         For i As Integer = 1 To 51
             Me.ProgressBar2.Value = i
-            Me.RS232.Output = ("AT+CMGD=" & CStr(i) & Chr(13) & Chr(10))
+            Me.RS232.Output = ("AT+CMGD=" & i & vbCrLf)
             System.Threading.Thread.Sleep(500)
             ' Data is not cleared inside the loop, so this check sees every reply received since
             ' Data was last cleared, not only the reply to the current index.
@@ -182,7 +182,7 @@ Partial Public Class Form1
         Me.MenuItem23.Enabled = True
         Me.MenuItem24.Enabled = True
 
-        Me.Invoke(New Action(Of String)(AddressOf Me.Datalog.AppendText), "OK!" & Chr(13) & Chr(10))
+        Me.Invoke(New Action(Of String)(AddressOf Me.Datalog.AppendText), "OK!" & vbCrLf)
         ListaSMS()
     End Sub
 
@@ -200,7 +200,7 @@ Partial Public Class Form1
         ' Data is cleared before the query, so whatever it holds afterwards starts with the reply
         ' to this command.
         Me.Data.Clear()
-        Me.RS232.Output = ("AT+CSCA?" & Chr(13) & Chr(10))
+        Me.RS232.Output = ("AT+CSCA?" & vbCrLf)
         Me.GroupBox3.Enabled = True
         Me.CSCA.Clear()
 
@@ -229,17 +229,17 @@ Partial Public Class Form1
                 Me.Data.Clear()
                 ' With PUK enabled the command takes the form AT+CPIN=<PUK>,<new PIN>. The text in
                 ' PIN becomes the new code.
-                Me.RS232.Output = ("AT+CPIN=" & Me.Form2.PUK.Text & "," & Me.Form2.PIN.Text & Chr(13) & Chr(10))
+                Me.RS232.Output = ("AT+CPIN=" & Me.Form2.PUK.Text & "," & Me.Form2.PIN.Text & vbCrLf)
                 ' Polls Data once a second. The loop has no timeout or count limit; it ends only
                 ' when OK followed by CR LF, or ERROR, appears in Data.
                 Do
                     System.Threading.Thread.Sleep(1000)
                     ' Matching OK together with its CR LF avoids matching the letters OK when they
                     ' appear inside other text.
-                    If InStr(Me.Data.Text, "OK" & Chr(13) & Chr(10)) = 0 Then
+                    If InStr(Me.Data.Text, "OK" & vbCrLf) = 0 Then
                     Else
                         ' Il PIN non sarà richiesto per sbloccare il telefono.
-                        Me.RS232.Output = ("AT+CLCK=" & Chr(34) & "SC" & Chr(34) & ",0," & Chr(34) & Me.Form2.PIN.Text & Chr(34) & Chr(13) & Chr(10))
+                        Me.RS232.Output = ("AT+CLCK=" & Chr(34) & "SC" & Chr(34) & ",0," & Chr(34) & Me.Form2.PIN.Text & Chr(34) & vbCrLf)
                         Me.Form2.info.Text = Msg.GetString("Msg42")
                         Exit Sub
                     End If
@@ -252,13 +252,13 @@ Partial Public Class Form1
                 Me.Data.Clear()
                 ' Without a PUK, only the PIN is sent. The reply handling below is the same as in
                 ' the PUK branch.
-                Me.RS232.Output = ("AT+CPIN=" & Me.Form2.PIN.Text & Chr(13) & Chr(10))
+                Me.RS232.Output = ("AT+CPIN=" & Me.Form2.PIN.Text & vbCrLf)
                 Do
                     System.Threading.Thread.Sleep(1000)
-                    If InStr(Me.Data.Text, "OK" & Chr(13) & Chr(10)) = 0 Then
+                    If InStr(Me.Data.Text, "OK" & vbCrLf) = 0 Then
                     Else
                         ' Il PIN non sarà richiesto per sbloccare il telefono.
-                        Me.RS232.Output = ("AT+CLCK=" & Chr(34) & "SC" & Chr(34) & ",0," & Chr(34) & Me.Form2.PIN.Text & Chr(34) & Chr(13) & Chr(10))
+                        Me.RS232.Output = ("AT+CLCK=" & Chr(34) & "SC" & Chr(34) & ",0," & Chr(34) & Me.Form2.PIN.Text & Chr(34) & vbCrLf)
                         Me.Form2.info.Text = Msg.GetString("Msg42")
                         Exit Sub
                     End If
@@ -321,23 +321,23 @@ Partial Public Class Form1
             End If
 
             Me.Loggato.Clear()
-            Me.Loggato.AppendText("*******************************************************" & Chr(13) & Chr(10))
-            Me.Loggato.AppendText(Msg.GetString("Msg60") & Now() & Chr(13) & Chr(10))
-            Me.Loggato.AppendText(Msg.GetString("Msg61") & Chr(13) & Chr(10))
-            Me.Loggato.AppendText("*******************************************************" & Chr(13) & Chr(10))
-            Me.Loggato.AppendText(Msg.GetString("Msg59") & " = " & Me.Produttore & Chr(13) & Chr(10))
-            Me.Loggato.AppendText("Firmware   = " & Me.Firmware & Chr(13) & Chr(10))
-            Me.Loggato.AppendText("Cod. IMEI  = " & Me.IMEI & Chr(13) & Chr(10))
-            Me.Loggato.AppendText("*******************************************************" & Chr(13) & Chr(10))
-            Me.Loggato.AppendText(Msg.GetString("Msg62") & Password & Chr(13) & Chr(10))
-            Me.Loggato.AppendText("---------------------------------------------" & Chr(13) & Chr(10))
-            Me.Loggato.AppendText(Msg.GetString("Msg63") & Ingressi & Chr(13) & Chr(10))
-            Me.Loggato.AppendText("---------------------------------------------" & Chr(13) & Chr(10))
-            Me.Loggato.AppendText(Msg.GetString("Msg64") & Espansione1 & Chr(13) & Chr(10))
-            Me.Loggato.AppendText(Msg.GetString("Msg65") & Espansione2 & Chr(13) & Chr(10))
-            Me.Loggato.AppendText("---------------------------------------------" & Chr(13) & Chr(10))
-            Me.Loggato.AppendText("*******************************************************" & Chr(13) & Chr(10))
-            Me.Loggato.AppendText(Msg.GetString("Msg66") & Chr(13) & Chr(10) & Chr(13) & Chr(10))
+            Me.Loggato.AppendText("*******************************************************" & vbCrLf)
+            Me.Loggato.AppendText(Msg.GetString("Msg60") & Now() & vbCrLf)
+            Me.Loggato.AppendText(Msg.GetString("Msg61") & vbCrLf)
+            Me.Loggato.AppendText("*******************************************************" & vbCrLf)
+            Me.Loggato.AppendText(Msg.GetString("Msg59") & " = " & Me.Produttore & vbCrLf)
+            Me.Loggato.AppendText("Firmware   = " & Me.Firmware & vbCrLf)
+            Me.Loggato.AppendText("Cod. IMEI  = " & Me.IMEI & vbCrLf)
+            Me.Loggato.AppendText("*******************************************************" & vbCrLf)
+            Me.Loggato.AppendText(Msg.GetString("Msg62") & Password & vbCrLf)
+            Me.Loggato.AppendText("---------------------------------------------" & vbCrLf)
+            Me.Loggato.AppendText(Msg.GetString("Msg63") & Ingressi & vbCrLf)
+            Me.Loggato.AppendText("---------------------------------------------" & vbCrLf)
+            Me.Loggato.AppendText(Msg.GetString("Msg64") & Espansione1 & vbCrLf)
+            Me.Loggato.AppendText(Msg.GetString("Msg65") & Espansione2 & vbCrLf)
+            Me.Loggato.AppendText("---------------------------------------------" & vbCrLf)
+            Me.Loggato.AppendText("*******************************************************" & vbCrLf)
+            Me.Loggato.AppendText(Msg.GetString("Msg66") & vbCrLf & vbCrLf)
             Me.Data.Clear()
 
             ' The storage selection is reset before listing, so the report always reflects the
@@ -349,7 +349,7 @@ Partial Public Class Form1
             Me.Data.Clear() ' in particolare azzeriamo la txt char che è centrale nella elaborazione SMS
             Me.ListView2.Items.Clear()
             ' The ALL filter returns read, unread, sent and unsent messages together.
-            Me.RS232.Output = ("AT+CMGL=" & Chr(34) & "ALL" & Chr(34) & Chr(13) & Chr(10)) ' Condizione ALL, come richiesto dal protocollo.
+            Me.RS232.Output = ("AT+CMGL=" & Chr(34) & "ALL" & Chr(34) & vbCrLf) ' Condizione ALL, come richiesto dal protocollo.
             Me.Invoke(New Action(Of String)(AddressOf Me.Datalog.AppendText), Msg.GetString("Msg22"))
 
 ' Busy wait, 100 ms per pass. It only ends once GroupBox6 is enabled again by whatever processes
@@ -368,7 +368,7 @@ attesa:
             Me.Invoke(New Func(Of DialogResult)(AddressOf Me.PrintPreviewDialog1.ShowDialog))
 
         Catch ex As Exception
-            Me.Invoke(New Action(Of String)(AddressOf Me.Datalog.AppendText), ex.Message & Chr(13) & Chr(10))
+            Me.Invoke(New Action(Of String)(AddressOf Me.Datalog.AppendText), ex.Message & vbCrLf)
         End Try
     End Sub
 
@@ -417,23 +417,23 @@ attesa:
             End If
 
             Me.Loggato.Clear()
-            Me.Loggato.AppendText("*******************************************************" & Chr(13) & Chr(10))
-            Me.Loggato.AppendText(Msg.GetString("Msg60") & Now() & Chr(13) & Chr(10))
-            Me.Loggato.AppendText(Msg.GetString("Msg61") & Chr(13) & Chr(10))
-            Me.Loggato.AppendText("*******************************************************" & Chr(13) & Chr(10))
-            Me.Loggato.AppendText(Msg.GetString("Msg59") & " = " & Me.Produttore & Chr(13) & Chr(10))
-            Me.Loggato.AppendText("Firmware   = " & Me.Firmware & Chr(13) & Chr(10))
-            Me.Loggato.AppendText("Cod. IMEI  = " & Me.IMEI & Chr(13) & Chr(10))
-            Me.Loggato.AppendText("*******************************************************" & Chr(13) & Chr(10))
-            Me.Loggato.AppendText(Msg.GetString("Msg62") & Password & Chr(13) & Chr(10))
-            Me.Loggato.AppendText("---------------------------------------------" & Chr(13) & Chr(10))
-            Me.Loggato.AppendText(Msg.GetString("Msg63") & Ingressi & Chr(13) & Chr(10))
-            Me.Loggato.AppendText("---------------------------------------------" & Chr(13) & Chr(10))
-            Me.Loggato.AppendText(Msg.GetString("Msg64") & Espansione1 & Chr(13) & Chr(10))
-            Me.Loggato.AppendText(Msg.GetString("Msg65") & Espansione2 & Chr(13) & Chr(10))
-            Me.Loggato.AppendText("---------------------------------------------" & Chr(13) & Chr(10))
-            Me.Loggato.AppendText("*******************************************************" & Chr(13) & Chr(10))
-            Me.Loggato.AppendText(Msg.GetString("Msg66") & Chr(13) & Chr(10) & Chr(13) & Chr(10))
+            Me.Loggato.AppendText("*******************************************************" & vbCrLf)
+            Me.Loggato.AppendText(Msg.GetString("Msg60") & Now() & vbCrLf)
+            Me.Loggato.AppendText(Msg.GetString("Msg61") & vbCrLf)
+            Me.Loggato.AppendText("*******************************************************" & vbCrLf)
+            Me.Loggato.AppendText(Msg.GetString("Msg59") & " = " & Me.Produttore & vbCrLf)
+            Me.Loggato.AppendText("Firmware   = " & Me.Firmware & vbCrLf)
+            Me.Loggato.AppendText("Cod. IMEI  = " & Me.IMEI & vbCrLf)
+            Me.Loggato.AppendText("*******************************************************" & vbCrLf)
+            Me.Loggato.AppendText(Msg.GetString("Msg62") & Password & vbCrLf)
+            Me.Loggato.AppendText("---------------------------------------------" & vbCrLf)
+            Me.Loggato.AppendText(Msg.GetString("Msg63") & Ingressi & vbCrLf)
+            Me.Loggato.AppendText("---------------------------------------------" & vbCrLf)
+            Me.Loggato.AppendText(Msg.GetString("Msg64") & Espansione1 & vbCrLf)
+            Me.Loggato.AppendText(Msg.GetString("Msg65") & Espansione2 & vbCrLf)
+            Me.Loggato.AppendText("---------------------------------------------" & vbCrLf)
+            Me.Loggato.AppendText("*******************************************************" & vbCrLf)
+            Me.Loggato.AppendText(Msg.GetString("Msg66") & vbCrLf & vbCrLf)
 
             Me.Posizione.SelectedIndex = 0 ' Memoria [SM]
 
@@ -441,7 +441,7 @@ attesa:
 
             Me.Data.Clear() ' in particolare azzeriamo la txt char che è centrale nella elaborazione SMS
             Me.ListView2.Items.Clear()
-            Me.RS232.Output = ("AT+CMGL=" & Chr(34) & "ALL" & Chr(34) & Chr(13) & Chr(10)) ' Condizione ALL, come richiesto dal protocollo.
+            Me.RS232.Output = ("AT+CMGL=" & Chr(34) & "ALL" & Chr(34) & vbCrLf) ' Condizione ALL, come richiesto dal protocollo.
             Me.Invoke(New Action(Of String)(AddressOf Me.Datalog.AppendText), Msg.GetString("Msg22"))
 
 attesa:
@@ -481,7 +481,7 @@ attesa:
             End With
 
         Catch ex As Exception
-            Me.Invoke(New Action(Of String)(AddressOf Me.Datalog.AppendText), ex.Message & Chr(13) & Chr(10))
+            Me.Invoke(New Action(Of String)(AddressOf Me.Datalog.AppendText), ex.Message & vbCrLf)
         End Try
 
     End Sub
@@ -517,13 +517,13 @@ attesa:
         If Char.IsControl(e.KeyChar) Then
             ' Backspace is let through and moves focus one field up the row. The full chain is P1
             ' to P2 and onward to P12.
-            If e.KeyChar = Chr(8) Then
+            If e.KeyChar = Chr(Keys.Back) Then
                 e.Handled = False
                 Me.P2.Focus()
             End If
         End If
         If Char.IsLetter(e.KeyChar) Then
-            Progetto1.BallonTip.ShowEditTip(Me.P1, Msg.GetString("Msg18"), Msg.GetString("Msg19") & Chr(13) & Chr(10) & Msg.GetString("Msg21"), Progetto1.BallonTip.BallonTipIcons.Critical)
+            Progetto1.BallonTip.ShowEditTip(Me.P1, Msg.GetString("Msg18"), Msg.GetString("Msg19") & vbCrLf & Msg.GetString("Msg21"), Progetto1.BallonTip.BallonTipIcons.Critical)
         End If
     End Sub
 #End Region
@@ -551,13 +551,13 @@ attesa:
             End If
         End If
         If Char.IsControl(e.KeyChar) Then
-            If e.KeyChar = Chr(8) Then
+            If e.KeyChar = Chr(Keys.Back) Then
                 e.Handled = False
                 Me.P3.Focus()
             End If
         End If
         If Char.IsLetter(e.KeyChar) Then
-            Progetto1.BallonTip.ShowEditTip(Me.P2, Msg.GetString("Msg18"), Msg.GetString("Msg19") & Chr(13) & Chr(10) & Msg.GetString("Msg21"), Progetto1.BallonTip.BallonTipIcons.Critical)
+            Progetto1.BallonTip.ShowEditTip(Me.P2, Msg.GetString("Msg18"), Msg.GetString("Msg19") & vbCrLf & Msg.GetString("Msg21"), Progetto1.BallonTip.BallonTipIcons.Critical)
         End If
 
     End Sub
@@ -582,13 +582,13 @@ attesa:
             End If
         End If
         If Char.IsControl(e.KeyChar) Then
-            If e.KeyChar = Chr(8) Then
+            If e.KeyChar = Chr(Keys.Back) Then
                 e.Handled = False
                 Me.P4.Focus()
             End If
         End If
         If Char.IsLetter(e.KeyChar) Then
-            Progetto1.BallonTip.ShowEditTip(Me.P3, Msg.GetString("Msg18"), Msg.GetString("Msg19") & Chr(13) & Chr(10) & Msg.GetString("Msg21"), Progetto1.BallonTip.BallonTipIcons.Critical)
+            Progetto1.BallonTip.ShowEditTip(Me.P3, Msg.GetString("Msg18"), Msg.GetString("Msg19") & vbCrLf & Msg.GetString("Msg21"), Progetto1.BallonTip.BallonTipIcons.Critical)
         End If
 
 
@@ -614,13 +614,13 @@ attesa:
             End If
         End If
         If Char.IsControl(e.KeyChar) Then
-            If e.KeyChar = Chr(8) Then
+            If e.KeyChar = Chr(Keys.Back) Then
                 e.Handled = False
                 Me.P5.Focus()
             End If
         End If
         If Char.IsLetter(e.KeyChar) Then
-            Progetto1.BallonTip.ShowEditTip(Me.P4, Msg.GetString("Msg18"), Msg.GetString("Msg19") & Chr(13) & Chr(10) & Msg.GetString("Msg21"), Progetto1.BallonTip.BallonTipIcons.Critical)
+            Progetto1.BallonTip.ShowEditTip(Me.P4, Msg.GetString("Msg18"), Msg.GetString("Msg19") & vbCrLf & Msg.GetString("Msg21"), Progetto1.BallonTip.BallonTipIcons.Critical)
         End If
     End Sub
 #End Region
@@ -644,13 +644,13 @@ attesa:
             End If
         End If
         If Char.IsControl(e.KeyChar) Then
-            If e.KeyChar = Chr(8) Then
+            If e.KeyChar = Chr(Keys.Back) Then
                 e.Handled = False
                 Me.P6.Focus()
             End If
         End If
         If Char.IsLetter(e.KeyChar) Then
-            Progetto1.BallonTip.ShowEditTip(Me.P5, Msg.GetString("Msg18"), Msg.GetString("Msg19") & Chr(13) & Chr(10) & Msg.GetString("Msg21"), Progetto1.BallonTip.BallonTipIcons.Critical)
+            Progetto1.BallonTip.ShowEditTip(Me.P5, Msg.GetString("Msg18"), Msg.GetString("Msg19") & vbCrLf & Msg.GetString("Msg21"), Progetto1.BallonTip.BallonTipIcons.Critical)
         End If
 
     End Sub
@@ -680,7 +680,7 @@ attesa:
             e.Handled = False
         End If
         If Char.IsLetter(e.KeyChar) Then
-            Progetto1.BallonTip.ShowEditTip(Me.P6, Msg.GetString("Msg18"), Msg.GetString("Msg19") & Chr(13) & Chr(10) & Msg.GetString("Msg21"), Progetto1.BallonTip.BallonTipIcons.Critical)
+            Progetto1.BallonTip.ShowEditTip(Me.P6, Msg.GetString("Msg18"), Msg.GetString("Msg19") & vbCrLf & Msg.GetString("Msg21"), Progetto1.BallonTip.BallonTipIcons.Critical)
         End If
     End Sub
 #End Region
@@ -706,13 +706,13 @@ attesa:
             End If
         End If
         If Char.IsControl(e.KeyChar) Then
-            If e.KeyChar = Chr(8) Then
+            If e.KeyChar = Chr(Keys.Back) Then
                 e.Handled = False
                 Me.P8.Focus()
             End If
         End If
         If Char.IsLetter(e.KeyChar) Then
-            Progetto1.BallonTip.ShowEditTip(Me.P7, Msg.GetString("Msg18"), Msg.GetString("Msg19") & Chr(13) & Chr(10) & Msg.GetString("Msg21"), Progetto1.BallonTip.BallonTipIcons.Critical)
+            Progetto1.BallonTip.ShowEditTip(Me.P7, Msg.GetString("Msg18"), Msg.GetString("Msg19") & vbCrLf & Msg.GetString("Msg21"), Progetto1.BallonTip.BallonTipIcons.Critical)
         End If
     End Sub
 #End Region
@@ -736,13 +736,13 @@ attesa:
             End If
         End If
         If Char.IsControl(e.KeyChar) Then
-            If e.KeyChar = Chr(8) Then
+            If e.KeyChar = Chr(Keys.Back) Then
                 e.Handled = False
                 Me.P9.Focus()
             End If
         End If
         If Char.IsLetter(e.KeyChar) Then
-            Progetto1.BallonTip.ShowEditTip(Me.P8, Msg.GetString("Msg18"), Msg.GetString("Msg19") & Chr(13) & Chr(10) & Msg.GetString("Msg21"), Progetto1.BallonTip.BallonTipIcons.Critical)
+            Progetto1.BallonTip.ShowEditTip(Me.P8, Msg.GetString("Msg18"), Msg.GetString("Msg19") & vbCrLf & Msg.GetString("Msg21"), Progetto1.BallonTip.BallonTipIcons.Critical)
         End If
 
     End Sub
@@ -767,13 +767,13 @@ attesa:
             End If
         End If
         If Char.IsControl(e.KeyChar) Then
-            If e.KeyChar = Chr(8) Then
+            If e.KeyChar = Chr(Keys.Back) Then
                 e.Handled = False
                 Me.P10.Focus()
             End If
         End If
         If Char.IsLetter(e.KeyChar) Then
-            Progetto1.BallonTip.ShowEditTip(Me.P9, Msg.GetString("Msg18"), Msg.GetString("Msg19") & Chr(13) & Chr(10) & Msg.GetString("Msg21"), Progetto1.BallonTip.BallonTipIcons.Critical)
+            Progetto1.BallonTip.ShowEditTip(Me.P9, Msg.GetString("Msg18"), Msg.GetString("Msg19") & vbCrLf & Msg.GetString("Msg21"), Progetto1.BallonTip.BallonTipIcons.Critical)
         End If
     End Sub
 #End Region
@@ -797,13 +797,13 @@ attesa:
             End If
         End If
         If Char.IsControl(e.KeyChar) Then
-            If e.KeyChar = Chr(8) Then
+            If e.KeyChar = Chr(Keys.Back) Then
                 e.Handled = False
                 Me.P11.Focus()
             End If
         End If
         If Char.IsLetter(e.KeyChar) Then
-            Progetto1.BallonTip.ShowEditTip(Me.P10, Msg.GetString("Msg18"), Msg.GetString("Msg19") & Chr(13) & Chr(10) & Msg.GetString("Msg21"), Progetto1.BallonTip.BallonTipIcons.Critical)
+            Progetto1.BallonTip.ShowEditTip(Me.P10, Msg.GetString("Msg18"), Msg.GetString("Msg19") & vbCrLf & Msg.GetString("Msg21"), Progetto1.BallonTip.BallonTipIcons.Critical)
         End If
     End Sub
 #End Region
@@ -827,13 +827,13 @@ attesa:
             End If
         End If
         If Char.IsControl(e.KeyChar) Then
-            If e.KeyChar = Chr(8) Then
+            If e.KeyChar = Chr(Keys.Back) Then
                 e.Handled = False
                 Me.P12.Focus()
             End If
         End If
         If Char.IsLetter(e.KeyChar) Then
-            Progetto1.BallonTip.ShowEditTip(Me.P11, Msg.GetString("Msg18"), Msg.GetString("Msg19") & Chr(13) & Chr(10) & Msg.GetString("Msg21"), Progetto1.BallonTip.BallonTipIcons.Critical)
+            Progetto1.BallonTip.ShowEditTip(Me.P11, Msg.GetString("Msg18"), Msg.GetString("Msg19") & vbCrLf & Msg.GetString("Msg21"), Progetto1.BallonTip.BallonTipIcons.Critical)
         End If
 
     End Sub
@@ -855,7 +855,7 @@ attesa:
         Dim Campi() As String
         ' Come in servizi, si lascia arrivare la risposta al comando precedente.
         System.Threading.Thread.Sleep(500)
-        For Each Riga As String In Split(Comando("AT+CPBR=1,4"), Chr(13) & Chr(10))
+        For Each Riga As String In Split(Comando("AT+CPBR=1,4"), vbCrLf)
             ' +CPBR: <indice>,"<numero>",<tipo>,"<nome>"
             If Riga.StartsWith("+CPBR: ") Then
                 Campi = Split(Mid(Riga, 8), ",")
@@ -863,7 +863,7 @@ attesa:
             End If
         Next
         Me.GroupBox2.Enabled = True
-        Me.Invoke(New Action(Of String)(AddressOf Me.Datalog.AppendText), "OK!" & Chr(13) & Chr(10))
+        Me.Invoke(New Action(Of String)(AddressOf Me.Datalog.AppendText), "OK!" & vbCrLf)
     End Sub
 
     ''' <summary>
@@ -898,7 +898,7 @@ attesa:
                                         Me.Data.Clear()
                                         Me.ListView2.Items.Clear()
                                     End Sub))
-        Me.RS232.Output = ("AT+CMGL=" & Chr(34) & "ALL" & Chr(34) & Chr(13) & Chr(10))
+        Me.RS232.Output = ("AT+CMGL=" & Chr(34) & "ALL" & Chr(34) & vbCrLf)
     End Sub
 
     ''' <summary>
@@ -917,14 +917,14 @@ attesa:
         Testo = Me.Data.Text
 
         ' +CSCA: "<numero>",<tipo>
-        If InStr(Testo, "+CSCA: ") <> 0 And InStr(Testo, "OK" & Chr(13) & Chr(10)) <> 0 Then
+        If InStr(Testo, "+CSCA: ") <> 0 And InStr(Testo, "OK" & vbCrLf) <> 0 Then
             Me.Centro.Text = Split(Mid(Testo, InStr(Testo, "+CSCA: ")), Chr(34))(1)
         End If
 
         ' La lista è completa quando, dopo il comando AT+CMGL, arriva OK.
         Lista = InStr(Testo, "AT+CMGL")
-        If Me.GroupBox6.Enabled = False And Lista <> 0 AndAlso InStr(Lista, Testo, Chr(10) & "OK" & Chr(13) & Chr(10)) <> 0 Then
-            Righe = Split(Testo, Chr(13) & Chr(10))
+        If Me.GroupBox6.Enabled = False And Lista <> 0 AndAlso InStr(Lista, Testo, vbLf & "OK" & vbCrLf) <> 0 Then
+            Righe = Split(Testo, vbCrLf)
             For r As Integer = 0 To UBound(Righe) - 1
                 ' +CMGL: <indice>,"<stato>","<numero>",, e nella riga dopo il testo
                 If Righe(r).StartsWith("+CMGL: ") Then
@@ -933,7 +933,7 @@ attesa:
                 End If
             Next
             Me.GroupBox6.Enabled = True
-            Me.Datalog.AppendText("OK!" & Chr(13) & Chr(10))
+            Me.Datalog.AppendText("OK!" & vbCrLf)
         End If
     End Sub
 
